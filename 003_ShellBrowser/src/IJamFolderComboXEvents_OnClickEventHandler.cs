@@ -1,0 +1,8 @@
+using System.Runtime.InteropServices;
+using stdole;
+
+namespace ShellBrowser
+{
+  [ComVisible(false)]
+  public delegate void IJamFolderComboXEvents_OnClickEventHandler();
+}
