@@ -967,7 +967,7 @@ namespace ShellBrowser
 
         public void Dispose()
         {
-            Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             // Suppressing finalization after the cleanup call keeps the finalizer from running the
             // same cleanup a second time.
             System.GC.SuppressFinalize(this);

@@ -508,7 +508,7 @@ namespace ShellBrowser
         {
             // Finalize is called directly here, so SuppressFinalize below keeps the garbage
             // collector from running it a second time.
-            Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             // This must come after Finalize. If Finalize throws, the finalizer stays registered
             // and still runs later.
             GC.SuppressFinalize(this);
@@ -826,7 +826,7 @@ namespace ShellBrowser
         {
             // Finalize runs directly here, and SuppressFinalize afterwards stops it from running
             // again at collection.
-            Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             GC.SuppressFinalize(this);
         } 
         #endregion
@@ -885,7 +885,7 @@ namespace ShellBrowser
         {
             // Finalize is invoked directly, and the following SuppressFinalize keeps the collector
             // from calling it again.
-            Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             GC.SuppressFinalize(this);
         } 
         #endregion

@@ -664,7 +664,7 @@ namespace ShellBrowser
         public void Dispose()
         {
             // Implementation of IDisposable.Dispose()
-            this.Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             // Suppressing finalization afterwards keeps the garbage collector from running the
             // same cleanup a second time.
             System.GC.SuppressFinalize(this);
@@ -715,7 +715,7 @@ namespace ShellBrowser
         public void Dispose()
         {
             // Implementation of IDisposable.Dispose()
-            this.Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             // Prevents a second, collector-driven run of the same cleanup.
             System.GC.SuppressFinalize(this);
         }
@@ -961,7 +961,7 @@ namespace ShellBrowser
         public void Dispose()
         {
             // Implementation of IDisposable.Dispose()
-            this.Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             // Stops the garbage collector from running the finalizer again after this explicit
             // cleanup.
             System.GC.SuppressFinalize(this);

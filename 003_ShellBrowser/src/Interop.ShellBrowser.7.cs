@@ -315,6 +315,10 @@ namespace ShellBrowser
   [ComImport()]
   public class JamBrowseForFolderClass : IJamBrowseForFolderX, JamBrowseForFolder, IJamBrowseForFolderXEvents_Event
   {
+      public virtual extern event IJamBrowseForFolderXEvents_OnChangeEventHandler OnChange;
+      public virtual extern event IJamBrowseForFolderXEvents_OnCloseEventHandler OnClose;
+      public virtual extern event IJamBrowseForFolderXEvents_OnShowEventHandler OnShow;
+
     
     // Methoden:
     

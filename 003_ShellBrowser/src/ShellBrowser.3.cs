@@ -14,6 +14,8 @@ namespace ShellBrowser
     [ComImport, Guid("4DC01CEA-D6BA-4A2B-B0BF-479E6CD0DCB1"), TypeLibType((short) 0x26), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("ShellBrowser.IJamShellChangeNotifierXEvents\0\0")]
     public class JamShellChangeNotifierClass : IJamShellChangeNotifierX, JamShellChangeNotifier, IJamShellChangeNotifierXEvents_Event
     {
+        public virtual extern event IJamShellChangeNotifierXEvents_OnChangeEventHandler OnChange;
+
         /// <summary>
         /// TypeLibFunc 0x40 is the hidden flag, so browsers of the type library do not list this
         /// member. It still dispatches by DispId.
@@ -35,6 +37,8 @@ namespace ShellBrowser
     [ComImport, Guid("A8B02DCA-7648-46D6-95A8-B84EC80CA49D"), TypeLibType((short) 0x22), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("ShellBrowser.IJamShellLinkXEvents\0\0")]
     public class JamShellLinkClass : IJamShellLinkX, JamShellLink, IJamShellLinkXEvents_Event
     {
+        public virtual extern event IJamShellLinkXEvents_OnChangeEventHandler OnChange;
+
         /// <summary>
         /// Each Register call pairs with an Unregister call taking the same control type. Release
         /// the registration with the matching Unregister before the control goes away.
@@ -86,6 +90,23 @@ namespace ShellBrowser
     [ComImport, Guid("9CDE10DA-6917-4FEA-9E89-9FBB451D8BC8"), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("ShellBrowser.IJamShellListEvents\0\0"), TypeLibType((short) 0x22)]
     public class JamShellListClass : IJamShellList, JamShellList, IJamShellListEvents_Event
     {
+        public virtual extern event IJamShellListEvents_OnPopulatedEventHandler OnPopulated;
+        public virtual extern event IJamShellListEvents_OnCreateColumnsEventHandler OnCreateColumns;
+        public virtual extern event IJamShellListEvents_OnContextMenuSelectEventHandler OnContextMenuSelect;
+        public virtual extern event IJamShellListEvents_OnCheckStateChangedEventHandler OnCheckStateChanged;
+        public virtual extern event IJamShellListEvents_OnClickEventHandler OnClick;
+        public virtual extern event IJamShellListEvents_OnDblClickEventHandler OnDblClick;
+        public virtual extern event IJamShellListEvents_OnKeyPressEventHandler OnKeyPress;
+        public virtual extern event IJamShellListEvents_OnResizeEventHandler OnResize;
+        public virtual extern event IJamShellListEvents_OnColumnDraggedEventHandler OnColumnDragged;
+        public virtual extern event IJamShellListEvents_OnPathChangedEventHandler OnPathChanged;
+        public virtual extern event IJamShellListEvents_OnAddItemEventHandler OnAddItem;
+        public virtual extern event IJamShellListEvents_OnBeforeShellDropEventHandler OnBeforeShellDrop;
+        public virtual extern event IJamShellListEvents_OnOperationEventHandler OnOperation;
+        public virtual extern event IJamShellListEvents_OnMouseEnterEventHandler OnMouseEnter;
+        public virtual extern event IJamShellListEvents_OnMouseLeaveEventHandler OnMouseLeave;
+        public virtual extern event IJamShellListEvents_OnBeforeFullRefreshEventHandler OnBeforeFullRefresh;
+
         /// <summary>
         /// SpecialName with a let_ prefix exposes this as a by-value property put. DispId -512 is
         /// the standard OLE Font property, and the value must be an IFontDisp from stdole.
@@ -196,6 +217,9 @@ namespace ShellBrowser
     [ComImport, ComSourceInterfaces("ShellBrowser.IJamSelectionListXEvents\0\0"), Guid("186BD6FE-E1E6-4C1A-A5A5-63DB5B9E888D"), TypeLibType((short) 0x22), ClassInterface(ClassInterfaceType.None)]
     public class JamSelectionListClass : IJamSelectionListX, JamSelectionList, IJamSelectionListXEvents_Event
     {
+        public virtual extern event IJamSelectionListXEvents_OnCompletedCalculateFilesEventHandler OnCompletedCalculateFiles;
+        public virtual extern event IJamSelectionListXEvents_OnChangeEventHandler OnChange;
+
         [DispId(0xcf), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern void Clear();
         /// <summary>
@@ -239,6 +263,12 @@ namespace ShellBrowser
     [ComImport, TypeLibType((short) 0x22), ComSourceInterfaces("ShellBrowser.IJamShellComboXEvents\0\0"), Guid("5999A3EE-E436-434A-A277-5A8A83CF3E98"), ClassInterface(ClassInterfaceType.None)]
     public class JamShellComboClass : IJamShellComboX, JamShellCombo, IJamShellComboXEvents_Event
     {
+        public virtual extern event IJamShellComboXEvents_OnChangeEventHandler OnChange;
+        public virtual extern event IJamShellComboXEvents_OnClickEventHandler OnClick;
+        public virtual extern event IJamShellComboXEvents_OnDropDownEventHandler OnDropDown;
+        public virtual extern event IJamShellComboXEvents_OnCloseUpEventHandler OnCloseUp;
+        public virtual extern event IJamShellComboXEvents_OnDblClickEventHandler OnDblClick;
+
         [DispId(-512), SpecialName, MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern void let_Font([In, MarshalAs(UnmanagedType.Interface), ComAliasName("stdole.IFontDisp")] IFontDisp Value);
         /// <summary>

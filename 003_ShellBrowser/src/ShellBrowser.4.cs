@@ -14,6 +14,20 @@ namespace ShellBrowser {
     [ClassInterface(((short)(0)))]
     [ComImport()]
     public class JamShellTreeClass : IJamShellTreeX, JamShellTree, IJamShellTreeXEvents_Event {
+        public virtual extern event IJamShellTreeXEvents_OnContextMenuSelectEventHandler OnContextMenuSelect;
+        public virtual extern event IJamShellTreeXEvents_OnCheckStateChangedEventHandler OnCheckStateChanged;
+        public virtual extern event IJamShellTreeXEvents_OnClickEventHandler OnClick;
+        public virtual extern event IJamShellTreeXEvents_OnDblClickEventHandler OnDblClick;
+        public virtual extern event IJamShellTreeXEvents_OnKeyPressEventHandler OnKeyPress;
+        public virtual extern event IJamShellTreeXEvents_OnBeforeShellDropEventHandler OnBeforeShellDrop;
+        public virtual extern event IJamShellTreeXEvents_OnAddFolderEventHandler OnAddFolder;
+        public virtual extern event IJamShellTreeXEvents_OnEditCanceledEventHandler OnEditCanceled;
+        public virtual extern event IJamShellTreeXEvents_OnUpdatedFolderEventHandler OnUpdatedFolder;
+        public virtual extern event IJamShellTreeXEvents_OnChangeEventHandler OnChange;
+        public virtual extern event IJamShellTreeXEvents_OnOperationEventHandler OnOperation;
+        public virtual extern event IJamShellTreeXEvents_OnMouseEnterEventHandler OnMouseEnter;
+        public virtual extern event IJamShellTreeXEvents_OnMouseLeaveEventHandler OnMouseLeave;
+
         
         [DispId(201)]
         virtual public extern bool InvokeCommandOnSelected([In()] [MarshalAs(UnmanagedType.BStr)] string Command);
@@ -139,6 +153,9 @@ namespace ShellBrowser {
     [ClassInterface(((short)(0)))]
     [ComImport()]
     public class JamThumbnailImageClass : IJamThumbnailImageX, JamThumbnailImage, IJamThumbnailImageXEvents_Event {
+        public virtual extern event IJamThumbnailImageXEvents_OnClickEventHandler OnClick;
+        public virtual extern event IJamThumbnailImageXEvents_OnDblClickEventHandler OnDblClick;
+
         
         /// <summary>
         /// This uses the same pattern as the tree class, but under a different DispId, 222 instead

@@ -15,6 +15,20 @@ namespace ShellBrowser
     [TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FControl)]
     public class JamFileListClass : IJamFileListX, JamFileList, IJamFileListXEvents_Event
     {
+        public virtual extern event IJamFileListXEvents_OnCreateColumnsEventHandler OnCreateColumns;
+        public virtual extern event IJamFileListXEvents_OnClickEventHandler OnClick;
+        public virtual extern event IJamFileListXEvents_OnDblClickEventHandler OnDblClick;
+        public virtual extern event IJamFileListXEvents_OnKeyPressEventHandler OnKeyPress;
+        public virtual extern event IJamFileListXEvents_OnResizeEventHandler OnResize;
+        public virtual extern event IJamFileListXEvents_OnColumnDraggedEventHandler OnColumnDragged;
+        public virtual extern event IJamFileListXEvents_OnEndSearchEventHandler OnEndSearch;
+        public virtual extern event IJamFileListXEvents_OnSearchProgressEventHandler OnSearchProgress;
+        public virtual extern event IJamFileListXEvents_OnAddItemEventHandler OnAddItem;
+        public virtual extern event IJamFileListXEvents_OnBeforeShellDropEventHandler OnBeforeShellDrop;
+        public virtual extern event IJamFileListXEvents_OnOperationEventHandler OnOperation;
+        public virtual extern event IJamFileListXEvents_OnMouseLeaveEventHandler OnMouseLeave;
+        public virtual extern event IJamFileListXEvents_OnMouseEnterEventHandler OnMouseEnter;
+
         /// <summary>
         /// Every member is extern with InternalCall/Runtime, so it has no managed body. The runtime
         /// routes each call to the COM object. The DispId must match the server's type library,
@@ -108,6 +122,19 @@ namespace ShellBrowser
     [TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FControl)]
     public class JamDriveListClass : IJamDriveList, JamDriveList, IJamDriveListEvents_Event
     {
+        public virtual extern event IJamDriveListEvents_OnAddPathEventHandler OnAddPath;
+        public virtual extern event IJamDriveListEvents_OnCreateColumnsEventHandler OnCreateColumns;
+        public virtual extern event IJamDriveListEvents_OnCheckStateChangedEventHandler OnCheckStateChanged;
+        public virtual extern event IJamDriveListEvents_OnMouseEnterEventHandler OnMouseEnter;
+        public virtual extern event IJamDriveListEvents_OnMouseLeaveEventHandler OnMouseLeave;
+        public virtual extern event IJamDriveListEvents_OnClickEventHandler OnClick;
+        public virtual extern event IJamDriveListEvents_OnDblClickEventHandler OnDblClick;
+        public virtual extern event IJamDriveListEvents_OnKeyPressEventHandler OnKeyPress;
+        public virtual extern event IJamDriveListEvents_OnResizeEventHandler OnResize;
+        public virtual extern event IJamDriveListEvents_OnColumnDraggedEventHandler OnColumnDragged;
+        public virtual extern event IJamDriveListEvents_OnBeforeShellDropEventHandler OnBeforeShellDrop;
+        public virtual extern event IJamDriveListEvents_OnOperationEventHandler OnOperation;
+
         /// <summary>
         /// DispIds are unique only within one interface. The values repeated from the file list
         /// class, such as 201 and 242, name different members here.
@@ -197,6 +224,13 @@ namespace ShellBrowser
     [TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FLicensed | TypeLibTypeFlags.FControl)]
     public class JamFolderComboClass : IJamFolderComboX, JamFolderCombo, IJamFolderComboXEvents_Event
     {
+        public virtual extern event IJamFolderComboXEvents_OnChangeEventHandler OnChange;
+        public virtual extern event IJamFolderComboXEvents_OnKeyPressEventHandler OnKeyPress;
+        public virtual extern event IJamFolderComboXEvents_OnDropDownEventHandler OnDropDown;
+        public virtual extern event IJamFolderComboXEvents_OnDblClickEventHandler OnDblClick;
+        public virtual extern event IJamFolderComboXEvents_OnCloseUpEventHandler OnCloseUp;
+        public virtual extern event IJamFolderComboXEvents_OnClickEventHandler OnClick;
+
         /// <summary>
         /// Returns an int from the control. What it denotes is defined by the server.
         /// </summary>
@@ -232,6 +266,8 @@ namespace ShellBrowser
     [TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FControl)]
     public class JamPathEditClass : IJamPathEditX, JamPathEdit, IJamPathEditXEvents_Event
     {
+        public virtual extern event IJamPathEditXEvents_OnChangeEventHandler OnChange;
+
         [DispId(-552), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         public extern virtual void AboutBox();
         [DispId(-512), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), SpecialName]
