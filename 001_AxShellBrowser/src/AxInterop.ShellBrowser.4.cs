@@ -408,7 +408,7 @@ namespace AxShellBrowser
                 // The control's IFont is converted to a managed Font only while properties are
                 // valid; otherwise the base font is returned.
                 if(ocx != null && PropsValid()) 
-					return AxHost.GetFontFromIFont(ocx.Font);
+					return AxHost.GetFontFromIFont(ocx.get_Font());
                 return base.Font; 
             }
             set

@@ -243,7 +243,7 @@ public class AxJamDriveList : AxHost {
     [DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
     [ComAliasName("stdole.IFontDisp")]
     public override Font Font {
-        get => _ocx is not null && PropsValid() ? GetFontFromIFont(_ocx.Font) : base.Font;
+        get => _ocx is not null && PropsValid() ? GetFontFromIFont(_ocx.get_Font()) : base.Font;
         set {
             // The font is converted to an OLE font before the base is updated, so a conversion
             // failure leaves both the base and the control unchanged.

@@ -254,13 +254,13 @@ namespace AxShellBrowser
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
 		[ComAliasName("stdole.IFontDisp")]
 		[Browsable(true)]
-		public override Font Font
+		public override System.Drawing.Font Font
 		{
 			get
 			{
 				if (ocx != null && PropsValid())
 				{
-					return GetFontFromIFont(ocx.Font);
+					return GetFontFromIFont(ocx.get_Font());
 				}
 				return base.Font;
 			}

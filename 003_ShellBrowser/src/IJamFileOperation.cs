@@ -46,5 +46,62 @@ namespace ShellBrowser
     [DispId(218)]
     [TypeLibFunc(TypeLibFuncFlags.FHidden)]
     void SetOptions([In] TJamFileOperationOptions Flag, [In] bool Include);
+
+    [DispId(-514)]
+    bool Enabled { get; [param: In] set; }
+
+    [DispId(202)]
+    bool OperationAborted { get; [param: In] set; }
+
+    [DispId(203)]
+    string Destination { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+    [DispId(204)]
+    TxJamOperationType Operation { get; [param: In] set; }
+
+    [DispId(205)]
+    string Title { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+    [DispId(206)]
+    bool ParentBackground { get; [param: In] set; }
+
+    [DispId(207)]
+    bool DoubleBuffered { get; [param: In] set; }
+
+    [DispId(208)]
+    bool AlignDisabled { get; }
+
+    [DispId(209)]
+    int VisibleDockClientCount { get; }
+
+    [DispId(215)]
+    bool Visible { get; [param: In] set; }
+
+    [DispId(219)]
+    bool soAllowUndo { get; [param: In] set; }
+
+    [DispId(220)]
+    bool soFilesOnly { get; [param: In] set; }
+
+    [DispId(221)]
+    bool soNoConfirmation { get; [param: In] set; }
+
+    [DispId(222)]
+    bool soNoConfirmMkDir { get; [param: In] set; }
+
+    [DispId(223)]
+    bool soNoErrorUI { get; [param: In] set; }
+
+    [DispId(224)]
+    bool soRenameCollision { get; [param: In] set; }
+
+    [DispId(225)]
+    bool soSilent { get; [param: In] set; }
+
+    [DispId(226)]
+    bool soSimpleProgress { get; [param: In] set; }
+
+    [DispId(227)]
+    StdVCL.IStrings SourceFiles { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
   }
 }

@@ -26,5 +26,47 @@ namespace ShellBrowser
     /// </summary>
     [DispId(-512)]
     void set_Font([In, MarshalAs(UnmanagedType.Interface), ComAliasName("stdole.IFontDisp")] ref IFontDisp Value);
+
+    [DispId(-514)]
+    bool Enabled { get; [param: In] set; }
+
+    [DispId(201)]
+    string Path { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+    [DispId(202)]
+    bool FolderMode { get; [param: In] set; }
+
+    [DispId(203)]
+    string DialogTitle { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+    [DispId(204)]
+    bool UseSystemFont { get; [param: In] set; }
+
+    [DispId(205)]
+    bool IsValidPath { get; [param: In] set; }
+
+    [DispId(206)]
+    string FileFilter { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+    [DispId(207)]
+    TBevelCut BevelInner { get; [param: In] set; }
+
+    [DispId(208)]
+    TBevelKind BevelKind { get; [param: In] set; }
+
+    [DispId(209)]
+    TBevelCut BevelOuter { get; [param: In] set; }
+
+    [DispId(210)]
+    TBorderStyle BorderStyle { get; [param: In] set; }
+
+    [DispId(212)]
+    bool Visible { get; [param: In] set; }
+
+    [DispId(213)]
+    bool ParentBackground { get; [param: In] set; }
+
+    [DispId(214)]
+    bool DoubleBuffered { get; [param: In] set; }
   }
 }

@@ -10,6 +10,17 @@ namespace ShellBrowser
   {
   }
 
+  /// <summary>
+  /// The search options object that the file list's SearchOptions property hands out; no member
+  /// of it is called here.
+  /// </summary>
+  [ComImport()]
+  [Guid("231E8F95-C76C-40B8-AF29-B58338A6233E")]
+  [TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
+  public interface JamSearchOptions
+  {
+  }
+
   [ComEventInterface(typeof(IJamSearchOptionsXEvents), typeof(IJamSearchOptionsXEvents_EventProvider))]
   [TypeLibType(TypeLibTypeFlags.FHidden)]
   [ComVisible(false)]

@@ -133,6 +133,111 @@ namespace ShellBrowser {
         
         [DispId(257)]
         void CancelEdit();
+
+        [DispId(-514)]
+        bool Enabled { get; [param: In] set; }
+
+        [DispId(-501)]
+        uint Color { get; [param: In] set; }
+
+        [DispId(203)]
+        bool ReadOnly { get; [param: In] set; }
+
+        [DispId(204)]
+        bool MultiSelect { get; [param: In] set; }
+
+        [DispId(212)]
+        int SortColumn { get; [param: In] set; }
+
+        [DispId(213)]
+        bool ReverseSortOrder { get; [param: In] set; }
+
+        [DispId(214)]
+        string SelectedPath { [return: MarshalAs(UnmanagedType.BStr)] get; }
+
+        [DispId(215)]
+        int SelCount { get; }
+
+        [DispId(216)]
+        bool AutomaticRefresh { get; [param: In] set; }
+
+        [DispId(217)]
+        bool Details { get; [param: In] set; }
+
+        [DispId(218)]
+        bool Checkboxes { get; [param: In] set; }
+
+        [DispId(219)]
+        bool ShellContextMenu { get; [param: In] set; }
+
+        [DispId(220)]
+        TScrollStyle ScrollBars { get; [param: In] set; }
+
+        [DispId(221)]
+        bool UseSystemFont { get; [param: In] set; }
+
+        [DispId(222)]
+        bool OleDragDrop { get; [param: In] set; }
+
+        [DispId(223)]
+        TBorderStyle BorderStyle { get; [param: In] set; }
+
+        [DispId(224)]
+        StdVCL.IStrings CheckedDrives { [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        [DispId(226)]
+        int Selected { get; }
+
+        [DispId(227)]
+        bool HideSelection { get; [param: In] set; }
+
+        [DispId(228)]
+        StdVCL.IStrings SelectedPaths { [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        [DispId(231)]
+        StdVCL.IStrings ExcludeList { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        [DispId(232)]
+        bool RowSelect { get; [param: In] set; }
+
+        [DispId(233)]
+        bool ShowColumnHeaders { get; [param: In] set; }
+
+        [DispId(234)]
+        bool Visible { get; [param: In] set; }
+
+        [DispId(235)]
+        bool HotTrack { get; [param: In] set; }
+
+        [DispId(236)]
+        bool FullDrag { get; [param: In] set; }
+
+        [DispId(245)]
+        bool FlatScrollBars { get; [param: In] set; }
+
+        [DispId(246)]
+        bool GridLines { get; [param: In] set; }
+
+        [DispId(248)]
+        int VisibleRowCount { get; }
+
+        [DispId(249)]
+        int ItemIndex { get; [param: In] set; }
+
+        [DispId(250)]
+        bool DoubleBuffered { get; [param: In] set; }
+
+        [DispId(251)]
+        bool AlignDisabled { get; }
+
+        [DispId(252)]
+        bool ShowShellObjectNames { get; [param: In] set; }
+
+        [DispId(253)]
+        uint StatusBarColor { get; [param: In] set; }
+
+        [DispId(225)]
+        [return: MarshalAs(UnmanagedType.BStr)] string get_Items([In] int Index);
     }
     
     /// <summary>
@@ -370,6 +475,129 @@ namespace ShellBrowser {
         
         [DispId(261)]
         void CancelEdit();
+
+        [DispId(-514)]
+        bool Enabled { get; [param: In] set; }
+
+        [DispId(-501)]
+        uint Color { get; [param: In] set; }
+
+        [DispId(205)]
+        int SortColumn { get; [param: In] set; }
+
+        [DispId(206)]
+        bool ReverseSortOrder { get; [param: In] set; }
+
+        [DispId(207)]
+        bool Details { get; [param: In] set; }
+
+        [DispId(208)]
+        bool ShellContextMenu { get; [param: In] set; }
+
+        [DispId(209)]
+        bool Thumbnails { get; [param: In] set; }
+
+        [DispId(210)]
+        int ThumbnailHeight { get; [param: In] set; }
+
+        [DispId(211)]
+        int ThumbnailWidth { get; [param: In] set; }
+
+        [DispId(212)]
+        bool OleDragDrop { get; [param: In] set; }
+
+        [DispId(213)]
+        bool AutomaticRefresh { get; [param: In] set; }
+
+        [DispId(214)]
+        TBorderStyle BorderStyle { get; [param: In] set; }
+
+        [DispId(215)]
+        JamShellLink ShellLink { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        [DispId(217)]
+        int ItemsCount { get; }
+
+        [DispId(218)]
+        bool HideSelection { get; [param: In] set; }
+
+        [DispId(219)]
+        JamSearchOptions SearchOptions { [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        [DispId(223)]
+        bool ReadOnly { get; [param: In] set; }
+
+        [DispId(224)]
+        bool RowSelect { get; [param: In] set; }
+
+        [DispId(225)]
+        bool ShowColumnHeaders { get; [param: In] set; }
+
+        [DispId(226)]
+        TViewStyle ViewStyle { get; [param: In] set; }
+
+        [DispId(227)]
+        bool Visible { get; [param: In] set; }
+
+        [DispId(228)]
+        bool HotTrack { get; [param: In] set; }
+
+        [DispId(229)]
+        bool FullDrag { get; [param: In] set; }
+
+        [DispId(238)]
+        bool Checkboxes { get; [param: In] set; }
+
+        [DispId(239)]
+        bool FlatScrollBars { get; [param: In] set; }
+
+        [DispId(240)]
+        bool GridLines { get; [param: In] set; }
+
+        [DispId(241)]
+        int SelCount { get; }
+
+        [DispId(244)]
+        int VisibleRowCount { get; }
+
+        [DispId(245)]
+        bool MultiSelect { get; [param: In] set; }
+
+        [DispId(246)]
+        int ItemIndex { get; [param: In] set; }
+
+        [DispId(247)]
+        bool DoubleBuffered { get; [param: In] set; }
+
+        [DispId(249)]
+        int Selected { get; }
+
+        [DispId(250)]
+        TScrollStyle ScrollBars { get; [param: In] set; }
+
+        [DispId(251)]
+        stdole.IFontDisp Font { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        [DispId(252)]
+        bool UseSystemFont { get; [param: In] set; }
+
+        [DispId(253)]
+        TJamCopyMode CopyMode { get; [param: In] set; }
+
+        [DispId(254)]
+        string SelectedPath { [return: MarshalAs(UnmanagedType.BStr)] get; }
+
+        [DispId(255)]
+        StdVCL.IStrings SelectedPaths { [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        [DispId(256)]
+        bool ShowOverlayIcons { get; [param: In] set; }
+
+        [DispId(259)]
+        bool CheckIfExists { get; [param: In] set; }
+
+        [DispId(248)]
+        [return: MarshalAs(UnmanagedType.BStr)] string get_Items([In] int Index);
     }
     
     /// <summary>

@@ -140,6 +140,9 @@ namespace ShellBrowser
     [MethodImpl(MethodImplOptions.InternalCall)]
     [DispId(251)]
     void CancelEdit();
+
+    [DispId(209)]
+    string SelectedFolder { [return: MarshalAs(UnmanagedType.BStr)] get; }
   }
   
   /// <summary>

@@ -216,6 +216,177 @@ namespace ShellBrowser
 
         [DispId(281)]
         void CancelEdit();
+
+        [DispId(-514)]
+        bool Enabled { get; [param: In] set; }
+
+        [DispId(-512)]
+        stdole.IFontDisp Font { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        [DispId(-501)]
+        uint Color { get; [param: In] set; }
+
+        [DispId(206)]
+        int SortColumn { get; [param: In] set; }
+
+        [DispId(207)]
+        bool ReverseSortOrder { get; [param: In] set; }
+
+        [DispId(209)]
+        bool Details { get; [param: In] set; }
+
+        [DispId(210)]
+        bool FileSystemOnly { get; [param: In] set; }
+
+        [DispId(211)]
+        string Filter { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(212)]
+        string Path { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(213)]
+        TJamShellFolder SpecialFolder { get; [param: In] set; }
+
+        [DispId(214)]
+        bool OleDragDrop { get; [param: In] set; }
+
+        [DispId(215)]
+        bool ShellContextMenu { get; [param: In] set; }
+
+        [DispId(216)]
+        bool ShowFolders { get; [param: In] set; }
+
+        [DispId(217)]
+        bool ShowParentFolder { get; [param: In] set; }
+
+        [DispId(218)]
+        bool Thumbnails { get; [param: In] set; }
+
+        [DispId(219)]
+        TViewStyle ViewStyle { get; [param: In] set; }
+
+        [DispId(220)]
+        bool CreateLinkOnDrop { get; [param: In] set; }
+
+        [DispId(221)]
+        bool Checkboxes { get; [param: In] set; }
+
+        [DispId(222)]
+        int ThumbnailHeight { get; [param: In] set; }
+
+        [DispId(223)]
+        int ThumbnailWidth { get; [param: In] set; }
+
+        [DispId(224)]
+        StdVCL.IStrings SelectedFiles { [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        [DispId(225)]
+        TBorderStyle BorderStyle { get; [param: In] set; }
+
+        [DispId(228)]
+        short DragCursor { get; [param: In] set; }
+
+        [DispId(229)]
+        bool HideSelection { get; [param: In] set; }
+
+        [DispId(231)]
+        int ItemsCount { get; }
+
+        [DispId(232)]
+        bool MultiSelect { get; [param: In] set; }
+
+        [DispId(235)]
+        bool ReadOnly { get; [param: In] set; }
+
+        [DispId(236)]
+        bool RowSelect { get; [param: In] set; }
+
+        [DispId(237)]
+        bool ShowColumnHeaders { get; [param: In] set; }
+
+        [DispId(238)]
+        bool Visible { get; [param: In] set; }
+
+        [DispId(239)]
+        bool HotTrack { get; [param: In] set; }
+
+        [DispId(240)]
+        bool FullDrag { get; [param: In] set; }
+
+        [DispId(250)]
+        bool FlatScrollBars { get; [param: In] set; }
+
+        [DispId(251)]
+        bool GridLines { get; [param: In] set; }
+
+        [DispId(252)]
+        int SelCount { get; }
+
+        [DispId(255)]
+        int VisibleRowCount { get; }
+
+        [DispId(256)]
+        int ItemIndex { get; [param: In] set; }
+
+        [DispId(257)]
+        bool DoubleBuffered { get; [param: In] set; }
+
+        [DispId(258)]
+        string BackgroundImage { [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(260)]
+        int HoverTime { get; [param: In] set; }
+
+        [DispId(261)]
+        bool UseSystemFont { get; [param: In] set; }
+
+        [DispId(262)]
+        TJamCopyMode CopyMode { get; [param: In] set; }
+
+        [DispId(264)]
+        bool ShowOverlayIcons { get; [param: In] set; }
+
+        [DispId(265)]
+        TJamBackgroundImageStyle BackgroundImageStyle { get; [param: In] set; }
+
+        [DispId(266)]
+        int Selected { get; }
+
+        [DispId(269)]
+        JamShellLink ShellLink { [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        [DispId(270)]
+        bool AutomaticRefresh { get; [param: In] set; }
+
+        [DispId(271)]
+        bool ShowNetHood { get; [param: In] set; }
+
+        [DispId(272)]
+        bool ShowRecycleBin { get; [param: In] set; }
+
+        [DispId(273)]
+        bool ShowErrorMessages { get; [param: In] set; }
+
+        [DispId(274)]
+        bool ShowHidden { get; [param: In] set; }
+
+        [DispId(275)]
+        bool ShowFiles { get; [param: In] set; }
+
+        [DispId(276)]
+        bool ShowContextMenuOnTop { get; [param: In] set; }
+
+        [DispId(277)]
+        bool ColorCompressed { get; [param: In] set; }
+
+        [DispId(278)]
+        bool NoFillOnStartup { get; [param: In] set; }
+
+        [DispId(279)]
+        bool ColorEncrypted { get; [param: In] set; }
+
+        [DispId(259)]
+        [return: MarshalAs(UnmanagedType.BStr)] string get_Items([In] int Index);
     }
 
     [ComImport]

@@ -208,6 +208,177 @@ namespace ShellBrowser
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0xea)]
         public virtual extern TJamShellFolder IsSpecialObject([In] int Index);
+
+        [DispId(-514)]
+        public virtual extern bool Enabled { get; [param: In] set; }
+
+        [DispId(-512)]
+        public virtual extern stdole.IFontDisp Font { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        [DispId(-501)]
+        public virtual extern uint Color { get; [param: In] set; }
+
+        [DispId(206)]
+        public virtual extern int SortColumn { get; [param: In] set; }
+
+        [DispId(207)]
+        public virtual extern bool ReverseSortOrder { get; [param: In] set; }
+
+        [DispId(209)]
+        public virtual extern bool Details { get; [param: In] set; }
+
+        [DispId(210)]
+        public virtual extern bool FileSystemOnly { get; [param: In] set; }
+
+        [DispId(211)]
+        public virtual extern string Filter { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(212)]
+        public virtual extern string Path { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(213)]
+        public virtual extern TJamShellFolder SpecialFolder { get; [param: In] set; }
+
+        [DispId(214)]
+        public virtual extern bool OleDragDrop { get; [param: In] set; }
+
+        [DispId(215)]
+        public virtual extern bool ShellContextMenu { get; [param: In] set; }
+
+        [DispId(216)]
+        public virtual extern bool ShowFolders { get; [param: In] set; }
+
+        [DispId(217)]
+        public virtual extern bool ShowParentFolder { get; [param: In] set; }
+
+        [DispId(218)]
+        public virtual extern bool Thumbnails { get; [param: In] set; }
+
+        [DispId(219)]
+        public virtual extern TViewStyle ViewStyle { get; [param: In] set; }
+
+        [DispId(220)]
+        public virtual extern bool CreateLinkOnDrop { get; [param: In] set; }
+
+        [DispId(221)]
+        public virtual extern bool Checkboxes { get; [param: In] set; }
+
+        [DispId(222)]
+        public virtual extern int ThumbnailHeight { get; [param: In] set; }
+
+        [DispId(223)]
+        public virtual extern int ThumbnailWidth { get; [param: In] set; }
+
+        [DispId(224)]
+        public virtual extern StdVCL.IStrings SelectedFiles { [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        [DispId(225)]
+        public virtual extern TBorderStyle BorderStyle { get; [param: In] set; }
+
+        [DispId(228)]
+        public virtual extern short DragCursor { get; [param: In] set; }
+
+        [DispId(229)]
+        public virtual extern bool HideSelection { get; [param: In] set; }
+
+        [DispId(231)]
+        public virtual extern int ItemsCount { get; }
+
+        [DispId(232)]
+        public virtual extern bool MultiSelect { get; [param: In] set; }
+
+        [DispId(235)]
+        public virtual extern bool ReadOnly { get; [param: In] set; }
+
+        [DispId(236)]
+        public virtual extern bool RowSelect { get; [param: In] set; }
+
+        [DispId(237)]
+        public virtual extern bool ShowColumnHeaders { get; [param: In] set; }
+
+        [DispId(238)]
+        public virtual extern bool Visible { get; [param: In] set; }
+
+        [DispId(239)]
+        public virtual extern bool HotTrack { get; [param: In] set; }
+
+        [DispId(240)]
+        public virtual extern bool FullDrag { get; [param: In] set; }
+
+        [DispId(250)]
+        public virtual extern bool FlatScrollBars { get; [param: In] set; }
+
+        [DispId(251)]
+        public virtual extern bool GridLines { get; [param: In] set; }
+
+        [DispId(252)]
+        public virtual extern int SelCount { get; }
+
+        [DispId(255)]
+        public virtual extern int VisibleRowCount { get; }
+
+        [DispId(256)]
+        public virtual extern int ItemIndex { get; [param: In] set; }
+
+        [DispId(257)]
+        public virtual extern bool DoubleBuffered { get; [param: In] set; }
+
+        [DispId(258)]
+        public virtual extern string BackgroundImage { [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(260)]
+        public virtual extern int HoverTime { get; [param: In] set; }
+
+        [DispId(261)]
+        public virtual extern bool UseSystemFont { get; [param: In] set; }
+
+        [DispId(262)]
+        public virtual extern TJamCopyMode CopyMode { get; [param: In] set; }
+
+        [DispId(264)]
+        public virtual extern bool ShowOverlayIcons { get; [param: In] set; }
+
+        [DispId(265)]
+        public virtual extern TJamBackgroundImageStyle BackgroundImageStyle { get; [param: In] set; }
+
+        [DispId(266)]
+        public virtual extern int Selected { get; }
+
+        [DispId(269)]
+        public virtual extern JamShellLink ShellLink { [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        [DispId(270)]
+        public virtual extern bool AutomaticRefresh { get; [param: In] set; }
+
+        [DispId(271)]
+        public virtual extern bool ShowNetHood { get; [param: In] set; }
+
+        [DispId(272)]
+        public virtual extern bool ShowRecycleBin { get; [param: In] set; }
+
+        [DispId(273)]
+        public virtual extern bool ShowErrorMessages { get; [param: In] set; }
+
+        [DispId(274)]
+        public virtual extern bool ShowHidden { get; [param: In] set; }
+
+        [DispId(275)]
+        public virtual extern bool ShowFiles { get; [param: In] set; }
+
+        [DispId(276)]
+        public virtual extern bool ShowContextMenuOnTop { get; [param: In] set; }
+
+        [DispId(277)]
+        public virtual extern bool ColorCompressed { get; [param: In] set; }
+
+        [DispId(278)]
+        public virtual extern bool NoFillOnStartup { get; [param: In] set; }
+
+        [DispId(279)]
+        public virtual extern bool ColorEncrypted { get; [param: In] set; }
+
+        [DispId(259)]
+        [return: MarshalAs(UnmanagedType.BStr)] public virtual extern string get_Items([In] int Index);
     }
 
     /// <summary>
@@ -297,5 +468,125 @@ namespace ShellBrowser
         public virtual extern object GetDelphiControl();
         [DispId(0xce), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern void FullRefresh();
+
+        [DispId(-517)]
+        public virtual extern string Text { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(-514)]
+        public virtual extern bool Enabled { get; [param: In] set; }
+
+        [DispId(-512)]
+        public virtual extern stdole.IFontDisp Font { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        [DispId(-501)]
+        public virtual extern uint Color { get; [param: In] set; }
+
+        [DispId(202)]
+        public virtual extern string SelectedFolder { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(203)]
+        public virtual extern int ItemIndex { get; [param: In] set; }
+
+        [DispId(204)]
+        public virtual extern bool FileSystemOnly { get; [param: In] set; }
+
+        [DispId(205)]
+        public virtual extern bool ShowContextMenu { get; [param: In] set; }
+
+        [DispId(207)]
+        public virtual extern bool ShowFiles { get; [param: In] set; }
+
+        [DispId(208)]
+        public virtual extern int ItemsCount { get; }
+
+        [DispId(209)]
+        public virtual extern short DragCursor { get; [param: In] set; }
+
+        [DispId(210)]
+        public virtual extern int DropDownCount { get; [param: In] set; }
+
+        [DispId(211)]
+        public virtual extern bool UseSystemFont { get; [param: In] set; }
+
+        [DispId(213)]
+        public virtual extern int ItemHeight { get; [param: In] set; }
+
+        [DispId(214)]
+        public virtual extern int MaxLength { get; [param: In] set; }
+
+        [DispId(217)]
+        public virtual extern bool Visible { get; [param: In] set; }
+
+        [DispId(218)]
+        public virtual extern bool Editable { get; [param: In] set; }
+
+        [DispId(219)]
+        public virtual extern bool ShowFullPath { get; [param: In] set; }
+
+        [DispId(220)]
+        public virtual extern TBevelCut BevelInner { get; [param: In] set; }
+
+        [DispId(221)]
+        public virtual extern TBevelKind BevelKind { get; [param: In] set; }
+
+        [DispId(222)]
+        public virtual extern TBevelCut BevelOuter { get; [param: In] set; }
+
+        [DispId(223)]
+        public virtual extern bool AutoComplete { get; [param: In] set; }
+
+        [DispId(224)]
+        public virtual extern bool AutoCloseUp { get; [param: In] set; }
+
+        [DispId(225)]
+        public virtual extern bool AutoDropDown { get; [param: In] set; }
+
+        [DispId(226)]
+        public virtual extern TEditCharCase CharCase { get; [param: In] set; }
+
+        [DispId(227)]
+        public virtual extern string SelText { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(232)]
+        public virtual extern bool DroppedDown { get; [param: In] set; }
+
+        [DispId(233)]
+        public virtual extern StdVCL.IStrings Items { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        [DispId(234)]
+        public virtual extern int SelLength { get; [param: In] set; }
+
+        [DispId(235)]
+        public virtual extern int SelStart { get; [param: In] set; }
+
+        [DispId(236)]
+        public virtual extern bool DoubleBuffered { get; [param: In] set; }
+
+        [DispId(246)]
+        public virtual extern JamShellLink ShellLink { [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        [DispId(247)]
+        public virtual extern bool ShowNetHood { get; [param: In] set; }
+
+        [DispId(248)]
+        public virtual extern bool ShowRecycleBin { get; [param: In] set; }
+
+        [DispId(249)]
+        public virtual extern bool ShowErrorMessages { get; [param: In] set; }
+
+        [DispId(250)]
+        public virtual extern bool ShowHidden { get; [param: In] set; }
+
+        [DispId(252)]
+        public virtual extern bool ShowContextMenuOnTop { get; [param: In] set; }
+
+        [DispId(253)]
+        public virtual extern bool ColorCompressed { get; [param: In] set; }
+
+        [DispId(254)]
+        public virtual extern bool ColorEncrypted { get; [param: In] set; }
+
+        [DispId(255)]
+        public virtual extern bool NoFillOnStartup { get; [param: In] set; }
     }
 }

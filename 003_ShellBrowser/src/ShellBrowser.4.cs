@@ -145,6 +145,9 @@ namespace ShellBrowser {
         
         [DispId(251)]
         virtual public extern void CancelEdit();
+
+        [DispId(209)]
+        public virtual extern string SelectedFolder { [return: MarshalAs(UnmanagedType.BStr)] get; }
     }
     
     [TypeLibType(((short)(34)))]

@@ -110,6 +110,129 @@ namespace ShellBrowser
         public extern virtual string ShowContextMenu([In] int x, [In] int y);
         [DispId(261), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         public extern virtual void CancelEdit();
+
+        [DispId(-514)]
+        public virtual extern bool Enabled { get; [param: In] set; }
+
+        [DispId(-501)]
+        public virtual extern uint Color { get; [param: In] set; }
+
+        [DispId(205)]
+        public virtual extern int SortColumn { get; [param: In] set; }
+
+        [DispId(206)]
+        public virtual extern bool ReverseSortOrder { get; [param: In] set; }
+
+        [DispId(207)]
+        public virtual extern bool Details { get; [param: In] set; }
+
+        [DispId(208)]
+        public virtual extern bool ShellContextMenu { get; [param: In] set; }
+
+        [DispId(209)]
+        public virtual extern bool Thumbnails { get; [param: In] set; }
+
+        [DispId(210)]
+        public virtual extern int ThumbnailHeight { get; [param: In] set; }
+
+        [DispId(211)]
+        public virtual extern int ThumbnailWidth { get; [param: In] set; }
+
+        [DispId(212)]
+        public virtual extern bool OleDragDrop { get; [param: In] set; }
+
+        [DispId(213)]
+        public virtual extern bool AutomaticRefresh { get; [param: In] set; }
+
+        [DispId(214)]
+        public virtual extern TBorderStyle BorderStyle { get; [param: In] set; }
+
+        [DispId(215)]
+        public virtual extern JamShellLink ShellLink { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        [DispId(217)]
+        public virtual extern int ItemsCount { get; }
+
+        [DispId(218)]
+        public virtual extern bool HideSelection { get; [param: In] set; }
+
+        [DispId(219)]
+        public virtual extern JamSearchOptions SearchOptions { [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        [DispId(223)]
+        public virtual extern bool ReadOnly { get; [param: In] set; }
+
+        [DispId(224)]
+        public virtual extern bool RowSelect { get; [param: In] set; }
+
+        [DispId(225)]
+        public virtual extern bool ShowColumnHeaders { get; [param: In] set; }
+
+        [DispId(226)]
+        public virtual extern TViewStyle ViewStyle { get; [param: In] set; }
+
+        [DispId(227)]
+        public virtual extern bool Visible { get; [param: In] set; }
+
+        [DispId(228)]
+        public virtual extern bool HotTrack { get; [param: In] set; }
+
+        [DispId(229)]
+        public virtual extern bool FullDrag { get; [param: In] set; }
+
+        [DispId(238)]
+        public virtual extern bool Checkboxes { get; [param: In] set; }
+
+        [DispId(239)]
+        public virtual extern bool FlatScrollBars { get; [param: In] set; }
+
+        [DispId(240)]
+        public virtual extern bool GridLines { get; [param: In] set; }
+
+        [DispId(241)]
+        public virtual extern int SelCount { get; }
+
+        [DispId(244)]
+        public virtual extern int VisibleRowCount { get; }
+
+        [DispId(245)]
+        public virtual extern bool MultiSelect { get; [param: In] set; }
+
+        [DispId(246)]
+        public virtual extern int ItemIndex { get; [param: In] set; }
+
+        [DispId(247)]
+        public virtual extern bool DoubleBuffered { get; [param: In] set; }
+
+        [DispId(249)]
+        public virtual extern int Selected { get; }
+
+        [DispId(250)]
+        public virtual extern TScrollStyle ScrollBars { get; [param: In] set; }
+
+        [DispId(251)]
+        public virtual extern stdole.IFontDisp Font { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        [DispId(252)]
+        public virtual extern bool UseSystemFont { get; [param: In] set; }
+
+        [DispId(253)]
+        public virtual extern TJamCopyMode CopyMode { get; [param: In] set; }
+
+        [DispId(254)]
+        public virtual extern string SelectedPath { [return: MarshalAs(UnmanagedType.BStr)] get; }
+
+        [DispId(255)]
+        public virtual extern StdVCL.IStrings SelectedPaths { [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        [DispId(256)]
+        public virtual extern bool ShowOverlayIcons { get; [param: In] set; }
+
+        [DispId(259)]
+        public virtual extern bool CheckIfExists { get; [param: In] set; }
+
+        [DispId(248)]
+        [return: MarshalAs(UnmanagedType.BStr)] public virtual extern string get_Items([In] int Index);
     }
 
     /// <summary>
@@ -211,6 +334,111 @@ namespace ShellBrowser
         public extern virtual string ShowContextMenu([In] int x, [In] int y);
         [DispId(257), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         public extern virtual void CancelEdit();
+
+        [DispId(-514)]
+        public virtual extern bool Enabled { get; [param: In] set; }
+
+        [DispId(-501)]
+        public virtual extern uint Color { get; [param: In] set; }
+
+        [DispId(203)]
+        public virtual extern bool ReadOnly { get; [param: In] set; }
+
+        [DispId(204)]
+        public virtual extern bool MultiSelect { get; [param: In] set; }
+
+        [DispId(212)]
+        public virtual extern int SortColumn { get; [param: In] set; }
+
+        [DispId(213)]
+        public virtual extern bool ReverseSortOrder { get; [param: In] set; }
+
+        [DispId(214)]
+        public virtual extern string SelectedPath { [return: MarshalAs(UnmanagedType.BStr)] get; }
+
+        [DispId(215)]
+        public virtual extern int SelCount { get; }
+
+        [DispId(216)]
+        public virtual extern bool AutomaticRefresh { get; [param: In] set; }
+
+        [DispId(217)]
+        public virtual extern bool Details { get; [param: In] set; }
+
+        [DispId(218)]
+        public virtual extern bool Checkboxes { get; [param: In] set; }
+
+        [DispId(219)]
+        public virtual extern bool ShellContextMenu { get; [param: In] set; }
+
+        [DispId(220)]
+        public virtual extern TScrollStyle ScrollBars { get; [param: In] set; }
+
+        [DispId(221)]
+        public virtual extern bool UseSystemFont { get; [param: In] set; }
+
+        [DispId(222)]
+        public virtual extern bool OleDragDrop { get; [param: In] set; }
+
+        [DispId(223)]
+        public virtual extern TBorderStyle BorderStyle { get; [param: In] set; }
+
+        [DispId(224)]
+        public virtual extern StdVCL.IStrings CheckedDrives { [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        [DispId(226)]
+        public virtual extern int Selected { get; }
+
+        [DispId(227)]
+        public virtual extern bool HideSelection { get; [param: In] set; }
+
+        [DispId(228)]
+        public virtual extern StdVCL.IStrings SelectedPaths { [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        [DispId(231)]
+        public virtual extern StdVCL.IStrings ExcludeList { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        [DispId(232)]
+        public virtual extern bool RowSelect { get; [param: In] set; }
+
+        [DispId(233)]
+        public virtual extern bool ShowColumnHeaders { get; [param: In] set; }
+
+        [DispId(234)]
+        public virtual extern bool Visible { get; [param: In] set; }
+
+        [DispId(235)]
+        public virtual extern bool HotTrack { get; [param: In] set; }
+
+        [DispId(236)]
+        public virtual extern bool FullDrag { get; [param: In] set; }
+
+        [DispId(245)]
+        public virtual extern bool FlatScrollBars { get; [param: In] set; }
+
+        [DispId(246)]
+        public virtual extern bool GridLines { get; [param: In] set; }
+
+        [DispId(248)]
+        public virtual extern int VisibleRowCount { get; }
+
+        [DispId(249)]
+        public virtual extern int ItemIndex { get; [param: In] set; }
+
+        [DispId(250)]
+        public virtual extern bool DoubleBuffered { get; [param: In] set; }
+
+        [DispId(251)]
+        public virtual extern bool AlignDisabled { get; }
+
+        [DispId(252)]
+        public virtual extern bool ShowShellObjectNames { get; [param: In] set; }
+
+        [DispId(253)]
+        public virtual extern uint StatusBarColor { get; [param: In] set; }
+
+        [DispId(225)]
+        [return: MarshalAs(UnmanagedType.BStr)] public virtual extern string get_Items([In] int Index);
     }
 
     /// <summary>
@@ -254,6 +482,78 @@ namespace ShellBrowser
         public extern virtual void DeleteSelected();
         [DispId(229), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         public extern virtual void SelectAll();
+
+        [DispId(-517)]
+        public virtual extern string Text { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(-514)]
+        public virtual extern bool Enabled { get; [param: In] set; }
+
+        [DispId(-501)]
+        public virtual extern uint Color { get; [param: In] set; }
+
+        [DispId(201)]
+        public virtual extern bool IncludeRemovableDrives { get; [param: In] set; }
+
+        [DispId(205)]
+        public virtual extern bool IncludeDrives { get; [param: In] set; }
+
+        [DispId(206)]
+        public virtual extern bool IncludeMyDocuments { get; [param: In] set; }
+
+        [DispId(207)]
+        public virtual extern string Version { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(208)]
+        public virtual extern bool UseSystemFont { get; [param: In] set; }
+
+        [DispId(212)]
+        public virtual extern int DropDownCount { get; [param: In] set; }
+
+        [DispId(215)]
+        public virtual extern int ItemHeight { get; [param: In] set; }
+
+        [DispId(216)]
+        public virtual extern int MaxLength { get; [param: In] set; }
+
+        [DispId(219)]
+        public virtual extern bool Sorted { get; [param: In] set; }
+
+        [DispId(220)]
+        public virtual extern bool Visible { get; [param: In] set; }
+
+        [DispId(221)]
+        public virtual extern bool AutoComplete { get; [param: In] set; }
+
+        [DispId(222)]
+        public virtual extern bool AutoCloseUp { get; [param: In] set; }
+
+        [DispId(223)]
+        public virtual extern bool AutoDropDown { get; [param: In] set; }
+
+        [DispId(224)]
+        public virtual extern TEditCharCase CharCase { get; [param: In] set; }
+
+        [DispId(225)]
+        public virtual extern string SelText { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(230)]
+        public virtual extern bool DroppedDown { get; [param: In] set; }
+
+        [DispId(231)]
+        public virtual extern StdVCL.IStrings Items { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        [DispId(232)]
+        public virtual extern int SelLength { get; [param: In] set; }
+
+        [DispId(233)]
+        public virtual extern int SelStart { get; [param: In] set; }
+
+        [DispId(234)]
+        public virtual extern int ItemIndex { get; [param: In] set; }
+
+        [DispId(235)]
+        public virtual extern bool DoubleBuffered { get; [param: In] set; }
     }
 
     /// <summary>
@@ -278,6 +578,48 @@ namespace ShellBrowser
         public extern virtual void let_Font([In][MarshalAs(UnmanagedType.Interface)][ComAliasName("stdole.IFontDisp")] stdole.IFontDisp Value);
         [DispId(-512), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), SpecialName]
         public extern virtual void set_Font([In][MarshalAs(UnmanagedType.Interface)][ComAliasName("stdole.IFontDisp")] ref stdole.IFontDisp Value);
+
+        [DispId(-514)]
+        public virtual extern bool Enabled { get; [param: In] set; }
+
+        [DispId(201)]
+        public virtual extern string Path { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(202)]
+        public virtual extern bool FolderMode { get; [param: In] set; }
+
+        [DispId(203)]
+        public virtual extern string DialogTitle { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(204)]
+        public virtual extern bool UseSystemFont { get; [param: In] set; }
+
+        [DispId(205)]
+        public virtual extern bool IsValidPath { get; [param: In] set; }
+
+        [DispId(206)]
+        public virtual extern string FileFilter { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(207)]
+        public virtual extern TBevelCut BevelInner { get; [param: In] set; }
+
+        [DispId(208)]
+        public virtual extern TBevelKind BevelKind { get; [param: In] set; }
+
+        [DispId(209)]
+        public virtual extern TBevelCut BevelOuter { get; [param: In] set; }
+
+        [DispId(210)]
+        public virtual extern TBorderStyle BorderStyle { get; [param: In] set; }
+
+        [DispId(212)]
+        public virtual extern bool Visible { get; [param: In] set; }
+
+        [DispId(213)]
+        public virtual extern bool ParentBackground { get; [param: In] set; }
+
+        [DispId(214)]
+        public virtual extern bool DoubleBuffered { get; [param: In] set; }
     }
 
     /// <summary>
@@ -317,6 +659,63 @@ namespace ShellBrowser
         public extern virtual bool GetOptions([In] TJamFileOperationOptions Flag);
         [DispId(218), TypeLibFunc((Int16)0x0040 /*FRestricted*/), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         public extern virtual void SetOptions([In] TJamFileOperationOptions Flag, [In] bool Include);
+
+        [DispId(-514)]
+        public virtual extern bool Enabled { get; [param: In] set; }
+
+        [DispId(202)]
+        public virtual extern bool OperationAborted { get; [param: In] set; }
+
+        [DispId(203)]
+        public virtual extern string Destination { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(204)]
+        public virtual extern TxJamOperationType Operation { get; [param: In] set; }
+
+        [DispId(205)]
+        public virtual extern string Title { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(206)]
+        public virtual extern bool ParentBackground { get; [param: In] set; }
+
+        [DispId(207)]
+        public virtual extern bool DoubleBuffered { get; [param: In] set; }
+
+        [DispId(208)]
+        public virtual extern bool AlignDisabled { get; }
+
+        [DispId(209)]
+        public virtual extern int VisibleDockClientCount { get; }
+
+        [DispId(215)]
+        public virtual extern bool Visible { get; [param: In] set; }
+
+        [DispId(219)]
+        public virtual extern bool soAllowUndo { get; [param: In] set; }
+
+        [DispId(220)]
+        public virtual extern bool soFilesOnly { get; [param: In] set; }
+
+        [DispId(221)]
+        public virtual extern bool soNoConfirmation { get; [param: In] set; }
+
+        [DispId(222)]
+        public virtual extern bool soNoConfirmMkDir { get; [param: In] set; }
+
+        [DispId(223)]
+        public virtual extern bool soNoErrorUI { get; [param: In] set; }
+
+        [DispId(224)]
+        public virtual extern bool soRenameCollision { get; [param: In] set; }
+
+        [DispId(225)]
+        public virtual extern bool soSilent { get; [param: In] set; }
+
+        [DispId(226)]
+        public virtual extern bool soSimpleProgress { get; [param: In] set; }
+
+        [DispId(227)]
+        public virtual extern StdVCL.IStrings SourceFiles { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
     }
 
     /// <summary>
