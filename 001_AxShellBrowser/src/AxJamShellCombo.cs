@@ -5,7 +5,6 @@ namespace AxShellBrowser
     using System.Runtime.InteropServices;
     using System.Drawing;
     using System.Windows.Forms;
-    using AxHost = System.Windows.Forms.AxHost;
 
     /// <summary>
     /// The CLSID in this attribute must match the string passed to the base constructor. Both name
