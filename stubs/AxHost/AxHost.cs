@@ -75,6 +75,13 @@ namespace AxShellBrowser
             base.Dispose(disposing);
         }
 
+        /// <summary>The wrappers override this to forward it to the control.</summary>
+        public new virtual bool Enabled
+        {
+            get { return base.Enabled; }
+            set { base.Enabled = value; }
+        }
+
         public object GetOcx()
         {
             return ocx;
@@ -131,6 +138,15 @@ namespace AxShellBrowser
             {
                 Font = font;
             }
+
+            public string Name { get { return Font.Name; } set { throw new NotSupportedException(); } }
+            public decimal Size { get { return (decimal)Font.SizeInPoints; } set { throw new NotSupportedException(); } }
+            public bool Bold { get { return Font.Bold; } set { throw new NotSupportedException(); } }
+            public bool Italic { get { return Font.Italic; } set { throw new NotSupportedException(); } }
+            public bool Underline { get { return Font.Underline; } set { throw new NotSupportedException(); } }
+            public bool Strikethrough { get { return Font.Strikeout; } set { throw new NotSupportedException(); } }
+            public short Weight { get { return (short)(Font.Bold ? 700 : 400); } set { throw new NotSupportedException(); } }
+            public short Charset { get { return Font.GdiCharSet; } set { throw new NotSupportedException(); } }
         }
 
         public delegate void AboutBoxDelegate();
