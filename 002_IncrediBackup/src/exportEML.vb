@@ -257,7 +257,7 @@ Public Class exportEML
             lItem.Checked = True
 
             lSub = New ListViewItem.ListViewSubItem
-            lSub.Text = main.mAccounts.mesComptesMail(currentUser).myFolders(i).MessageCount()
+            lSub.Text = main.mAccounts.mesComptesMail(currentUser).myFolders(i).MessageCount
             lItem.SubItems.Add(lSub)
 
 
