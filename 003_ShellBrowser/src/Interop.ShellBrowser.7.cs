@@ -140,6 +140,9 @@ namespace ShellBrowser
     [MethodImpl(MethodImplOptions.InternalCall)]
     [DispId(251)]
     void CancelEdit();
+
+    [DispId(209)]
+    string SelectedFolder { [return: MarshalAs(UnmanagedType.BStr)] get; }
   }
   
   /// <summary>
@@ -315,6 +318,10 @@ namespace ShellBrowser
   [ComImport()]
   public class JamBrowseForFolderClass : IJamBrowseForFolderX, JamBrowseForFolder, IJamBrowseForFolderXEvents_Event
   {
+      public virtual extern event IJamBrowseForFolderXEvents_OnChangeEventHandler OnChange;
+      public virtual extern event IJamBrowseForFolderXEvents_OnCloseEventHandler OnClose;
+      public virtual extern event IJamBrowseForFolderXEvents_OnShowEventHandler OnShow;
+
     
     // Methoden:
     

@@ -14,6 +14,8 @@ namespace ShellBrowser
     [ComImport, Guid("4DC01CEA-D6BA-4A2B-B0BF-479E6CD0DCB1"), TypeLibType((short) 0x26), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("ShellBrowser.IJamShellChangeNotifierXEvents\0\0")]
     public class JamShellChangeNotifierClass : IJamShellChangeNotifierX, JamShellChangeNotifier, IJamShellChangeNotifierXEvents_Event
     {
+        public virtual extern event IJamShellChangeNotifierXEvents_OnChangeEventHandler OnChange;
+
         /// <summary>
         /// TypeLibFunc 0x40 is the hidden flag, so browsers of the type library do not list this
         /// member. It still dispatches by DispId.
@@ -35,6 +37,8 @@ namespace ShellBrowser
     [ComImport, Guid("A8B02DCA-7648-46D6-95A8-B84EC80CA49D"), TypeLibType((short) 0x22), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("ShellBrowser.IJamShellLinkXEvents\0\0")]
     public class JamShellLinkClass : IJamShellLinkX, JamShellLink, IJamShellLinkXEvents_Event
     {
+        public virtual extern event IJamShellLinkXEvents_OnChangeEventHandler OnChange;
+
         /// <summary>
         /// Each Register call pairs with an Unregister call taking the same control type. Release
         /// the registration with the matching Unregister before the control goes away.
@@ -86,6 +90,23 @@ namespace ShellBrowser
     [ComImport, Guid("9CDE10DA-6917-4FEA-9E89-9FBB451D8BC8"), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("ShellBrowser.IJamShellListEvents\0\0"), TypeLibType((short) 0x22)]
     public class JamShellListClass : IJamShellList, JamShellList, IJamShellListEvents_Event
     {
+        public virtual extern event IJamShellListEvents_OnPopulatedEventHandler OnPopulated;
+        public virtual extern event IJamShellListEvents_OnCreateColumnsEventHandler OnCreateColumns;
+        public virtual extern event IJamShellListEvents_OnContextMenuSelectEventHandler OnContextMenuSelect;
+        public virtual extern event IJamShellListEvents_OnCheckStateChangedEventHandler OnCheckStateChanged;
+        public virtual extern event IJamShellListEvents_OnClickEventHandler OnClick;
+        public virtual extern event IJamShellListEvents_OnDblClickEventHandler OnDblClick;
+        public virtual extern event IJamShellListEvents_OnKeyPressEventHandler OnKeyPress;
+        public virtual extern event IJamShellListEvents_OnResizeEventHandler OnResize;
+        public virtual extern event IJamShellListEvents_OnColumnDraggedEventHandler OnColumnDragged;
+        public virtual extern event IJamShellListEvents_OnPathChangedEventHandler OnPathChanged;
+        public virtual extern event IJamShellListEvents_OnAddItemEventHandler OnAddItem;
+        public virtual extern event IJamShellListEvents_OnBeforeShellDropEventHandler OnBeforeShellDrop;
+        public virtual extern event IJamShellListEvents_OnOperationEventHandler OnOperation;
+        public virtual extern event IJamShellListEvents_OnMouseEnterEventHandler OnMouseEnter;
+        public virtual extern event IJamShellListEvents_OnMouseLeaveEventHandler OnMouseLeave;
+        public virtual extern event IJamShellListEvents_OnBeforeFullRefreshEventHandler OnBeforeFullRefresh;
+
         /// <summary>
         /// SpecialName with a let_ prefix exposes this as a by-value property put. DispId -512 is
         /// the standard OLE Font property, and the value must be an IFontDisp from stdole.
@@ -187,6 +208,177 @@ namespace ShellBrowser
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0xea)]
         public virtual extern TJamShellFolder IsSpecialObject([In] int Index);
+
+        [DispId(-514)]
+        public virtual extern bool Enabled { get; [param: In] set; }
+
+        [DispId(-512)]
+        public virtual extern stdole.IFontDisp Font { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        [DispId(-501)]
+        public virtual extern uint Color { get; [param: In] set; }
+
+        [DispId(206)]
+        public virtual extern int SortColumn { get; [param: In] set; }
+
+        [DispId(207)]
+        public virtual extern bool ReverseSortOrder { get; [param: In] set; }
+
+        [DispId(209)]
+        public virtual extern bool Details { get; [param: In] set; }
+
+        [DispId(210)]
+        public virtual extern bool FileSystemOnly { get; [param: In] set; }
+
+        [DispId(211)]
+        public virtual extern string Filter { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(212)]
+        public virtual extern string Path { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(213)]
+        public virtual extern TJamShellFolder SpecialFolder { get; [param: In] set; }
+
+        [DispId(214)]
+        public virtual extern bool OleDragDrop { get; [param: In] set; }
+
+        [DispId(215)]
+        public virtual extern bool ShellContextMenu { get; [param: In] set; }
+
+        [DispId(216)]
+        public virtual extern bool ShowFolders { get; [param: In] set; }
+
+        [DispId(217)]
+        public virtual extern bool ShowParentFolder { get; [param: In] set; }
+
+        [DispId(218)]
+        public virtual extern bool Thumbnails { get; [param: In] set; }
+
+        [DispId(219)]
+        public virtual extern TViewStyle ViewStyle { get; [param: In] set; }
+
+        [DispId(220)]
+        public virtual extern bool CreateLinkOnDrop { get; [param: In] set; }
+
+        [DispId(221)]
+        public virtual extern bool Checkboxes { get; [param: In] set; }
+
+        [DispId(222)]
+        public virtual extern int ThumbnailHeight { get; [param: In] set; }
+
+        [DispId(223)]
+        public virtual extern int ThumbnailWidth { get; [param: In] set; }
+
+        [DispId(224)]
+        public virtual extern StdVCL.IStrings SelectedFiles { [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        [DispId(225)]
+        public virtual extern TBorderStyle BorderStyle { get; [param: In] set; }
+
+        [DispId(228)]
+        public virtual extern short DragCursor { get; [param: In] set; }
+
+        [DispId(229)]
+        public virtual extern bool HideSelection { get; [param: In] set; }
+
+        [DispId(231)]
+        public virtual extern int ItemsCount { get; }
+
+        [DispId(232)]
+        public virtual extern bool MultiSelect { get; [param: In] set; }
+
+        [DispId(235)]
+        public virtual extern bool ReadOnly { get; [param: In] set; }
+
+        [DispId(236)]
+        public virtual extern bool RowSelect { get; [param: In] set; }
+
+        [DispId(237)]
+        public virtual extern bool ShowColumnHeaders { get; [param: In] set; }
+
+        [DispId(238)]
+        public virtual extern bool Visible { get; [param: In] set; }
+
+        [DispId(239)]
+        public virtual extern bool HotTrack { get; [param: In] set; }
+
+        [DispId(240)]
+        public virtual extern bool FullDrag { get; [param: In] set; }
+
+        [DispId(250)]
+        public virtual extern bool FlatScrollBars { get; [param: In] set; }
+
+        [DispId(251)]
+        public virtual extern bool GridLines { get; [param: In] set; }
+
+        [DispId(252)]
+        public virtual extern int SelCount { get; }
+
+        [DispId(255)]
+        public virtual extern int VisibleRowCount { get; }
+
+        [DispId(256)]
+        public virtual extern int ItemIndex { get; [param: In] set; }
+
+        [DispId(257)]
+        public virtual extern bool DoubleBuffered { get; [param: In] set; }
+
+        [DispId(258)]
+        public virtual extern string BackgroundImage { [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(260)]
+        public virtual extern int HoverTime { get; [param: In] set; }
+
+        [DispId(261)]
+        public virtual extern bool UseSystemFont { get; [param: In] set; }
+
+        [DispId(262)]
+        public virtual extern TJamCopyMode CopyMode { get; [param: In] set; }
+
+        [DispId(264)]
+        public virtual extern bool ShowOverlayIcons { get; [param: In] set; }
+
+        [DispId(265)]
+        public virtual extern TJamBackgroundImageStyle BackgroundImageStyle { get; [param: In] set; }
+
+        [DispId(266)]
+        public virtual extern int Selected { get; }
+
+        [DispId(269)]
+        public virtual extern JamShellLink ShellLink { [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        [DispId(270)]
+        public virtual extern bool AutomaticRefresh { get; [param: In] set; }
+
+        [DispId(271)]
+        public virtual extern bool ShowNetHood { get; [param: In] set; }
+
+        [DispId(272)]
+        public virtual extern bool ShowRecycleBin { get; [param: In] set; }
+
+        [DispId(273)]
+        public virtual extern bool ShowErrorMessages { get; [param: In] set; }
+
+        [DispId(274)]
+        public virtual extern bool ShowHidden { get; [param: In] set; }
+
+        [DispId(275)]
+        public virtual extern bool ShowFiles { get; [param: In] set; }
+
+        [DispId(276)]
+        public virtual extern bool ShowContextMenuOnTop { get; [param: In] set; }
+
+        [DispId(277)]
+        public virtual extern bool ColorCompressed { get; [param: In] set; }
+
+        [DispId(278)]
+        public virtual extern bool NoFillOnStartup { get; [param: In] set; }
+
+        [DispId(279)]
+        public virtual extern bool ColorEncrypted { get; [param: In] set; }
+
+        [DispId(259)]
+        [return: MarshalAs(UnmanagedType.BStr)] public virtual extern string get_Items([In] int Index);
     }
 
     /// <summary>
@@ -196,6 +388,9 @@ namespace ShellBrowser
     [ComImport, ComSourceInterfaces("ShellBrowser.IJamSelectionListXEvents\0\0"), Guid("186BD6FE-E1E6-4C1A-A5A5-63DB5B9E888D"), TypeLibType((short) 0x22), ClassInterface(ClassInterfaceType.None)]
     public class JamSelectionListClass : IJamSelectionListX, JamSelectionList, IJamSelectionListXEvents_Event
     {
+        public virtual extern event IJamSelectionListXEvents_OnCompletedCalculateFilesEventHandler OnCompletedCalculateFiles;
+        public virtual extern event IJamSelectionListXEvents_OnChangeEventHandler OnChange;
+
         [DispId(0xcf), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern void Clear();
         /// <summary>
@@ -239,6 +434,12 @@ namespace ShellBrowser
     [ComImport, TypeLibType((short) 0x22), ComSourceInterfaces("ShellBrowser.IJamShellComboXEvents\0\0"), Guid("5999A3EE-E436-434A-A277-5A8A83CF3E98"), ClassInterface(ClassInterfaceType.None)]
     public class JamShellComboClass : IJamShellComboX, JamShellCombo, IJamShellComboXEvents_Event
     {
+        public virtual extern event IJamShellComboXEvents_OnChangeEventHandler OnChange;
+        public virtual extern event IJamShellComboXEvents_OnClickEventHandler OnClick;
+        public virtual extern event IJamShellComboXEvents_OnDropDownEventHandler OnDropDown;
+        public virtual extern event IJamShellComboXEvents_OnCloseUpEventHandler OnCloseUp;
+        public virtual extern event IJamShellComboXEvents_OnDblClickEventHandler OnDblClick;
+
         [DispId(-512), SpecialName, MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern void let_Font([In, MarshalAs(UnmanagedType.Interface), ComAliasName("stdole.IFontDisp")] IFontDisp Value);
         /// <summary>
@@ -267,5 +468,125 @@ namespace ShellBrowser
         public virtual extern object GetDelphiControl();
         [DispId(0xce), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern void FullRefresh();
+
+        [DispId(-517)]
+        public virtual extern string Text { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(-514)]
+        public virtual extern bool Enabled { get; [param: In] set; }
+
+        [DispId(-512)]
+        public virtual extern stdole.IFontDisp Font { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        [DispId(-501)]
+        public virtual extern uint Color { get; [param: In] set; }
+
+        [DispId(202)]
+        public virtual extern string SelectedFolder { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(203)]
+        public virtual extern int ItemIndex { get; [param: In] set; }
+
+        [DispId(204)]
+        public virtual extern bool FileSystemOnly { get; [param: In] set; }
+
+        [DispId(205)]
+        public virtual extern bool ShowContextMenu { get; [param: In] set; }
+
+        [DispId(207)]
+        public virtual extern bool ShowFiles { get; [param: In] set; }
+
+        [DispId(208)]
+        public virtual extern int ItemsCount { get; }
+
+        [DispId(209)]
+        public virtual extern short DragCursor { get; [param: In] set; }
+
+        [DispId(210)]
+        public virtual extern int DropDownCount { get; [param: In] set; }
+
+        [DispId(211)]
+        public virtual extern bool UseSystemFont { get; [param: In] set; }
+
+        [DispId(213)]
+        public virtual extern int ItemHeight { get; [param: In] set; }
+
+        [DispId(214)]
+        public virtual extern int MaxLength { get; [param: In] set; }
+
+        [DispId(217)]
+        public virtual extern bool Visible { get; [param: In] set; }
+
+        [DispId(218)]
+        public virtual extern bool Editable { get; [param: In] set; }
+
+        [DispId(219)]
+        public virtual extern bool ShowFullPath { get; [param: In] set; }
+
+        [DispId(220)]
+        public virtual extern TBevelCut BevelInner { get; [param: In] set; }
+
+        [DispId(221)]
+        public virtual extern TBevelKind BevelKind { get; [param: In] set; }
+
+        [DispId(222)]
+        public virtual extern TBevelCut BevelOuter { get; [param: In] set; }
+
+        [DispId(223)]
+        public virtual extern bool AutoComplete { get; [param: In] set; }
+
+        [DispId(224)]
+        public virtual extern bool AutoCloseUp { get; [param: In] set; }
+
+        [DispId(225)]
+        public virtual extern bool AutoDropDown { get; [param: In] set; }
+
+        [DispId(226)]
+        public virtual extern TEditCharCase CharCase { get; [param: In] set; }
+
+        [DispId(227)]
+        public virtual extern string SelText { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(232)]
+        public virtual extern bool DroppedDown { get; [param: In] set; }
+
+        [DispId(233)]
+        public virtual extern StdVCL.IStrings Items { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        [DispId(234)]
+        public virtual extern int SelLength { get; [param: In] set; }
+
+        [DispId(235)]
+        public virtual extern int SelStart { get; [param: In] set; }
+
+        [DispId(236)]
+        public virtual extern bool DoubleBuffered { get; [param: In] set; }
+
+        [DispId(246)]
+        public virtual extern JamShellLink ShellLink { [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        [DispId(247)]
+        public virtual extern bool ShowNetHood { get; [param: In] set; }
+
+        [DispId(248)]
+        public virtual extern bool ShowRecycleBin { get; [param: In] set; }
+
+        [DispId(249)]
+        public virtual extern bool ShowErrorMessages { get; [param: In] set; }
+
+        [DispId(250)]
+        public virtual extern bool ShowHidden { get; [param: In] set; }
+
+        [DispId(252)]
+        public virtual extern bool ShowContextMenuOnTop { get; [param: In] set; }
+
+        [DispId(253)]
+        public virtual extern bool ColorCompressed { get; [param: In] set; }
+
+        [DispId(254)]
+        public virtual extern bool ColorEncrypted { get; [param: In] set; }
+
+        [DispId(255)]
+        public virtual extern bool NoFillOnStartup { get; [param: In] set; }
     }
 }
