@@ -54,10 +54,10 @@ Partial Class bookDetailDB3
         '
         'TextFirstName
         '
-        Me.TextFirstName.Location = New System.Drawing.Point(140, 6)
+        Me.TextFirstName.Location = New System.Drawing.Point(150, 6)
         Me.TextFirstName.Name = "TextFirstName"
         Me.TextFirstName.ReadOnly = True
-        Me.TextFirstName.Size = New System.Drawing.Size(230, 20)
+        Me.TextFirstName.Size = New System.Drawing.Size(220, 20)
         Me.TextFirstName.TabIndex = 1
         '
         'LabelLastName
@@ -70,10 +70,10 @@ Partial Class bookDetailDB3
         '
         'TextLastName
         '
-        Me.TextLastName.Location = New System.Drawing.Point(140, 32)
+        Me.TextLastName.Location = New System.Drawing.Point(150, 32)
         Me.TextLastName.Name = "TextLastName"
         Me.TextLastName.ReadOnly = True
-        Me.TextLastName.Size = New System.Drawing.Size(230, 20)
+        Me.TextLastName.Size = New System.Drawing.Size(220, 20)
         Me.TextLastName.TabIndex = 3
         '
         'LabelDisplayName
@@ -86,10 +86,10 @@ Partial Class bookDetailDB3
         '
         'TextDisplayName
         '
-        Me.TextDisplayName.Location = New System.Drawing.Point(140, 58)
+        Me.TextDisplayName.Location = New System.Drawing.Point(150, 58)
         Me.TextDisplayName.Name = "TextDisplayName"
         Me.TextDisplayName.ReadOnly = True
-        Me.TextDisplayName.Size = New System.Drawing.Size(230, 20)
+        Me.TextDisplayName.Size = New System.Drawing.Size(220, 20)
         Me.TextDisplayName.TabIndex = 5
         '
         'LabelEmail
@@ -102,10 +102,10 @@ Partial Class bookDetailDB3
         '
         'TextEmail
         '
-        Me.TextEmail.Location = New System.Drawing.Point(140, 84)
+        Me.TextEmail.Location = New System.Drawing.Point(150, 84)
         Me.TextEmail.Name = "TextEmail"
         Me.TextEmail.ReadOnly = True
-        Me.TextEmail.Size = New System.Drawing.Size(230, 20)
+        Me.TextEmail.Size = New System.Drawing.Size(220, 20)
         Me.TextEmail.TabIndex = 7
         '
         'LabelNotes
@@ -118,10 +118,10 @@ Partial Class bookDetailDB3
         '
         'TextNotes
         '
-        Me.TextNotes.Location = New System.Drawing.Point(140, 110)
+        Me.TextNotes.Location = New System.Drawing.Point(150, 110)
         Me.TextNotes.Name = "TextNotes"
         Me.TextNotes.ReadOnly = True
-        Me.TextNotes.Size = New System.Drawing.Size(230, 20)
+        Me.TextNotes.Size = New System.Drawing.Size(220, 20)
         Me.TextNotes.TabIndex = 9
         '
         'LabelPhone
@@ -134,10 +134,10 @@ Partial Class bookDetailDB3
         '
         'TextPhone
         '
-        Me.TextPhone.Location = New System.Drawing.Point(140, 136)
+        Me.TextPhone.Location = New System.Drawing.Point(150, 136)
         Me.TextPhone.Name = "TextPhone"
         Me.TextPhone.ReadOnly = True
-        Me.TextPhone.Size = New System.Drawing.Size(230, 20)
+        Me.TextPhone.Size = New System.Drawing.Size(220, 20)
         Me.TextPhone.TabIndex = 11
         '
         'LabelAddress
@@ -150,10 +150,10 @@ Partial Class bookDetailDB3
         '
         'TextAddress
         '
-        Me.TextAddress.Location = New System.Drawing.Point(140, 162)
+        Me.TextAddress.Location = New System.Drawing.Point(150, 162)
         Me.TextAddress.Name = "TextAddress"
         Me.TextAddress.ReadOnly = True
-        Me.TextAddress.Size = New System.Drawing.Size(230, 20)
+        Me.TextAddress.Size = New System.Drawing.Size(220, 20)
         Me.TextAddress.TabIndex = 13
         '
         'LabelMobile
@@ -166,10 +166,10 @@ Partial Class bookDetailDB3
         '
         'TextMobile
         '
-        Me.TextMobile.Location = New System.Drawing.Point(140, 188)
+        Me.TextMobile.Location = New System.Drawing.Point(150, 188)
         Me.TextMobile.Name = "TextMobile"
         Me.TextMobile.ReadOnly = True
-        Me.TextMobile.Size = New System.Drawing.Size(230, 20)
+        Me.TextMobile.Size = New System.Drawing.Size(220, 20)
         Me.TextMobile.TabIndex = 15
         '
         'LabelWebSite
@@ -182,10 +182,10 @@ Partial Class bookDetailDB3
         '
         'TextWebSite
         '
-        Me.TextWebSite.Location = New System.Drawing.Point(140, 214)
+        Me.TextWebSite.Location = New System.Drawing.Point(150, 214)
         Me.TextWebSite.Name = "TextWebSite"
         Me.TextWebSite.ReadOnly = True
-        Me.TextWebSite.Size = New System.Drawing.Size(230, 20)
+        Me.TextWebSite.Size = New System.Drawing.Size(220, 20)
         Me.TextWebSite.TabIndex = 17
         '
         'LabelPhone2
@@ -198,10 +198,10 @@ Partial Class bookDetailDB3
         '
         'TextPhone2
         '
-        Me.TextPhone2.Location = New System.Drawing.Point(140, 240)
+        Me.TextPhone2.Location = New System.Drawing.Point(150, 240)
         Me.TextPhone2.Name = "TextPhone2"
         Me.TextPhone2.ReadOnly = True
-        Me.TextPhone2.Size = New System.Drawing.Size(230, 20)
+        Me.TextPhone2.Size = New System.Drawing.Size(220, 20)
         Me.TextPhone2.TabIndex = 19
         '
         'bookDetailDB3

@@ -88,10 +88,10 @@ Partial Class bookDetailIMH
         '
         'TextPrenom
         '
-        Me.TextPrenom.Location = New System.Drawing.Point(140, 6)
+        Me.TextPrenom.Location = New System.Drawing.Point(150, 6)
         Me.TextPrenom.Name = "TextPrenom"
         Me.TextPrenom.ReadOnly = True
-        Me.TextPrenom.Size = New System.Drawing.Size(230, 20)
+        Me.TextPrenom.Size = New System.Drawing.Size(220, 20)
         Me.TextPrenom.TabIndex = 1
         '
         'LabelDeuxiemePrenom
@@ -104,10 +104,10 @@ Partial Class bookDetailIMH
         '
         'TextDeuxiemePrenom
         '
-        Me.TextDeuxiemePrenom.Location = New System.Drawing.Point(140, 32)
+        Me.TextDeuxiemePrenom.Location = New System.Drawing.Point(150, 32)
         Me.TextDeuxiemePrenom.Name = "TextDeuxiemePrenom"
         Me.TextDeuxiemePrenom.ReadOnly = True
-        Me.TextDeuxiemePrenom.Size = New System.Drawing.Size(230, 20)
+        Me.TextDeuxiemePrenom.Size = New System.Drawing.Size(220, 20)
         Me.TextDeuxiemePrenom.TabIndex = 3
         '
         'LabelNom2Famille
@@ -120,10 +120,10 @@ Partial Class bookDetailIMH
         '
         'TextNom2Famille
         '
-        Me.TextNom2Famille.Location = New System.Drawing.Point(140, 58)
+        Me.TextNom2Famille.Location = New System.Drawing.Point(150, 58)
         Me.TextNom2Famille.Name = "TextNom2Famille"
         Me.TextNom2Famille.ReadOnly = True
-        Me.TextNom2Famille.Size = New System.Drawing.Size(230, 20)
+        Me.TextNom2Famille.Size = New System.Drawing.Size(220, 20)
         Me.TextNom2Famille.TabIndex = 5
         '
         'LabelNomAffichage
@@ -136,10 +136,10 @@ Partial Class bookDetailIMH
         '
         'TextNomAffichage
         '
-        Me.TextNomAffichage.Location = New System.Drawing.Point(140, 84)
+        Me.TextNomAffichage.Location = New System.Drawing.Point(150, 84)
         Me.TextNomAffichage.Name = "TextNomAffichage"
         Me.TextNomAffichage.ReadOnly = True
-        Me.TextNomAffichage.Size = New System.Drawing.Size(230, 20)
+        Me.TextNomAffichage.Size = New System.Drawing.Size(220, 20)
         Me.TextNomAffichage.TabIndex = 7
         '
         'Labelmail
@@ -152,10 +152,10 @@ Partial Class bookDetailIMH
         '
         'Textmail
         '
-        Me.Textmail.Location = New System.Drawing.Point(140, 110)
+        Me.Textmail.Location = New System.Drawing.Point(150, 110)
         Me.Textmail.Name = "Textmail"
         Me.Textmail.ReadOnly = True
-        Me.Textmail.Size = New System.Drawing.Size(230, 20)
+        Me.Textmail.Size = New System.Drawing.Size(220, 20)
         Me.Textmail.TabIndex = 9
         '
         'LabelMonTitre
@@ -168,10 +168,10 @@ Partial Class bookDetailIMH
         '
         'TextMonTitre
         '
-        Me.TextMonTitre.Location = New System.Drawing.Point(140, 136)
+        Me.TextMonTitre.Location = New System.Drawing.Point(150, 136)
         Me.TextMonTitre.Name = "TextMonTitre"
         Me.TextMonTitre.ReadOnly = True
-        Me.TextMonTitre.Size = New System.Drawing.Size(230, 20)
+        Me.TextMonTitre.Size = New System.Drawing.Size(220, 20)
         Me.TextMonTitre.TabIndex = 11
         '
         'LabelRemarques
@@ -184,10 +184,10 @@ Partial Class bookDetailIMH
         '
         'TextRemarques
         '
-        Me.TextRemarques.Location = New System.Drawing.Point(140, 162)
+        Me.TextRemarques.Location = New System.Drawing.Point(150, 162)
         Me.TextRemarques.Name = "TextRemarques"
         Me.TextRemarques.ReadOnly = True
-        Me.TextRemarques.Size = New System.Drawing.Size(230, 20)
+        Me.TextRemarques.Size = New System.Drawing.Size(220, 20)
         Me.TextRemarques.TabIndex = 13
         '
         'LabelMonTelephone
@@ -200,10 +200,10 @@ Partial Class bookDetailIMH
         '
         'TextMonTelephone
         '
-        Me.TextMonTelephone.Location = New System.Drawing.Point(140, 188)
+        Me.TextMonTelephone.Location = New System.Drawing.Point(150, 188)
         Me.TextMonTelephone.Name = "TextMonTelephone"
         Me.TextMonTelephone.ReadOnly = True
-        Me.TextMonTelephone.Size = New System.Drawing.Size(230, 20)
+        Me.TextMonTelephone.Size = New System.Drawing.Size(220, 20)
         Me.TextMonTelephone.TabIndex = 15
         '
         'LabelMaRue
@@ -216,10 +216,10 @@ Partial Class bookDetailIMH
         '
         'TextMaRue
         '
-        Me.TextMaRue.Location = New System.Drawing.Point(140, 214)
+        Me.TextMaRue.Location = New System.Drawing.Point(150, 214)
         Me.TextMaRue.Name = "TextMaRue"
         Me.TextMaRue.ReadOnly = True
-        Me.TextMaRue.Size = New System.Drawing.Size(230, 20)
+        Me.TextMaRue.Size = New System.Drawing.Size(220, 20)
         Me.TextMaRue.TabIndex = 17
         '
         'LabelMaVille
@@ -232,10 +232,10 @@ Partial Class bookDetailIMH
         '
         'TextMaVille
         '
-        Me.TextMaVille.Location = New System.Drawing.Point(140, 240)
+        Me.TextMaVille.Location = New System.Drawing.Point(150, 240)
         Me.TextMaVille.Name = "TextMaVille"
         Me.TextMaVille.ReadOnly = True
-        Me.TextMaVille.Size = New System.Drawing.Size(230, 20)
+        Me.TextMaVille.Size = New System.Drawing.Size(220, 20)
         Me.TextMaVille.TabIndex = 19
         '
         'LabelMaProvince
@@ -248,10 +248,10 @@ Partial Class bookDetailIMH
         '
         'TextMaProvince
         '
-        Me.TextMaProvince.Location = New System.Drawing.Point(140, 266)
+        Me.TextMaProvince.Location = New System.Drawing.Point(150, 266)
         Me.TextMaProvince.Name = "TextMaProvince"
         Me.TextMaProvince.ReadOnly = True
-        Me.TextMaProvince.Size = New System.Drawing.Size(230, 20)
+        Me.TextMaProvince.Size = New System.Drawing.Size(220, 20)
         Me.TextMaProvince.TabIndex = 21
         '
         'LabelMonCodePostal
@@ -264,10 +264,10 @@ Partial Class bookDetailIMH
         '
         'TextMonCodePostal
         '
-        Me.TextMonCodePostal.Location = New System.Drawing.Point(140, 292)
+        Me.TextMonCodePostal.Location = New System.Drawing.Point(150, 292)
         Me.TextMonCodePostal.Name = "TextMonCodePostal"
         Me.TextMonCodePostal.ReadOnly = True
-        Me.TextMonCodePostal.Size = New System.Drawing.Size(230, 20)
+        Me.TextMonCodePostal.Size = New System.Drawing.Size(220, 20)
         Me.TextMonCodePostal.TabIndex = 23
         '
         'LabelMonPays
@@ -280,10 +280,10 @@ Partial Class bookDetailIMH
         '
         'TextMonPays
         '
-        Me.TextMonPays.Location = New System.Drawing.Point(140, 318)
+        Me.TextMonPays.Location = New System.Drawing.Point(150, 318)
         Me.TextMonPays.Name = "TextMonPays"
         Me.TextMonPays.ReadOnly = True
-        Me.TextMonPays.Size = New System.Drawing.Size(230, 20)
+        Me.TextMonPays.Size = New System.Drawing.Size(220, 20)
         Me.TextMonPays.TabIndex = 25
         '
         'LabelMonFax
@@ -296,10 +296,10 @@ Partial Class bookDetailIMH
         '
         'TextMonFax
         '
-        Me.TextMonFax.Location = New System.Drawing.Point(140, 344)
+        Me.TextMonFax.Location = New System.Drawing.Point(150, 344)
         Me.TextMonFax.Name = "TextMonFax"
         Me.TextMonFax.ReadOnly = True
-        Me.TextMonFax.Size = New System.Drawing.Size(230, 20)
+        Me.TextMonFax.Size = New System.Drawing.Size(220, 20)
         Me.TextMonFax.TabIndex = 27
         '
         'LabelMonPortable
@@ -312,10 +312,10 @@ Partial Class bookDetailIMH
         '
         'TextMonPortable
         '
-        Me.TextMonPortable.Location = New System.Drawing.Point(140, 370)
+        Me.TextMonPortable.Location = New System.Drawing.Point(150, 370)
         Me.TextMonPortable.Name = "TextMonPortable"
         Me.TextMonPortable.ReadOnly = True
-        Me.TextMonPortable.Size = New System.Drawing.Size(230, 20)
+        Me.TextMonPortable.Size = New System.Drawing.Size(220, 20)
         Me.TextMonPortable.TabIndex = 29
         '
         'LabelMaPageWeb
@@ -328,10 +328,10 @@ Partial Class bookDetailIMH
         '
         'TextMaPageWeb
         '
-        Me.TextMaPageWeb.Location = New System.Drawing.Point(140, 396)
+        Me.TextMaPageWeb.Location = New System.Drawing.Point(150, 396)
         Me.TextMaPageWeb.Name = "TextMaPageWeb"
         Me.TextMaPageWeb.ReadOnly = True
-        Me.TextMaPageWeb.Size = New System.Drawing.Size(230, 20)
+        Me.TextMaPageWeb.Size = New System.Drawing.Size(220, 20)
         Me.TextMaPageWeb.TabIndex = 31
         '
         'LabelSctTel
@@ -344,10 +344,10 @@ Partial Class bookDetailIMH
         '
         'TextSctTel
         '
-        Me.TextSctTel.Location = New System.Drawing.Point(140, 422)
+        Me.TextSctTel.Location = New System.Drawing.Point(150, 422)
         Me.TextSctTel.Name = "TextSctTel"
         Me.TextSctTel.ReadOnly = True
-        Me.TextSctTel.Size = New System.Drawing.Size(230, 20)
+        Me.TextSctTel.Size = New System.Drawing.Size(220, 20)
         Me.TextSctTel.TabIndex = 33
         '
         'LabelSctNom
@@ -360,10 +360,10 @@ Partial Class bookDetailIMH
         '
         'TextSctNom
         '
-        Me.TextSctNom.Location = New System.Drawing.Point(140, 448)
+        Me.TextSctNom.Location = New System.Drawing.Point(150, 448)
         Me.TextSctNom.Name = "TextSctNom"
         Me.TextSctNom.ReadOnly = True
-        Me.TextSctNom.Size = New System.Drawing.Size(230, 20)
+        Me.TextSctNom.Size = New System.Drawing.Size(220, 20)
         Me.TextSctNom.TabIndex = 35
         '
         'LabelSctVille
@@ -376,10 +376,10 @@ Partial Class bookDetailIMH
         '
         'TextSctVille
         '
-        Me.TextSctVille.Location = New System.Drawing.Point(140, 474)
+        Me.TextSctVille.Location = New System.Drawing.Point(150, 474)
         Me.TextSctVille.Name = "TextSctVille"
         Me.TextSctVille.ReadOnly = True
-        Me.TextSctVille.Size = New System.Drawing.Size(230, 20)
+        Me.TextSctVille.Size = New System.Drawing.Size(220, 20)
         Me.TextSctVille.TabIndex = 37
         '
         'LabelSctProvince
@@ -392,10 +392,10 @@ Partial Class bookDetailIMH
         '
         'TextSctProvince
         '
-        Me.TextSctProvince.Location = New System.Drawing.Point(140, 500)
+        Me.TextSctProvince.Location = New System.Drawing.Point(150, 500)
         Me.TextSctProvince.Name = "TextSctProvince"
         Me.TextSctProvince.ReadOnly = True
-        Me.TextSctProvince.Size = New System.Drawing.Size(230, 20)
+        Me.TextSctProvince.Size = New System.Drawing.Size(220, 20)
         Me.TextSctProvince.TabIndex = 39
         '
         'LabelSctRue
@@ -408,10 +408,10 @@ Partial Class bookDetailIMH
         '
         'TextSctRue
         '
-        Me.TextSctRue.Location = New System.Drawing.Point(140, 526)
+        Me.TextSctRue.Location = New System.Drawing.Point(150, 526)
         Me.TextSctRue.Name = "TextSctRue"
         Me.TextSctRue.ReadOnly = True
-        Me.TextSctRue.Size = New System.Drawing.Size(230, 20)
+        Me.TextSctRue.Size = New System.Drawing.Size(220, 20)
         Me.TextSctRue.TabIndex = 41
         '
         'LabelSctCodePostal
@@ -424,10 +424,10 @@ Partial Class bookDetailIMH
         '
         'TextSctCodePostal
         '
-        Me.TextSctCodePostal.Location = New System.Drawing.Point(140, 552)
+        Me.TextSctCodePostal.Location = New System.Drawing.Point(150, 552)
         Me.TextSctCodePostal.Name = "TextSctCodePostal"
         Me.TextSctCodePostal.ReadOnly = True
-        Me.TextSctCodePostal.Size = New System.Drawing.Size(230, 20)
+        Me.TextSctCodePostal.Size = New System.Drawing.Size(220, 20)
         Me.TextSctCodePostal.TabIndex = 43
         '
         'LabelSctPays
@@ -440,10 +440,10 @@ Partial Class bookDetailIMH
         '
         'TextSctPays
         '
-        Me.TextSctPays.Location = New System.Drawing.Point(140, 578)
+        Me.TextSctPays.Location = New System.Drawing.Point(150, 578)
         Me.TextSctPays.Name = "TextSctPays"
         Me.TextSctPays.ReadOnly = True
-        Me.TextSctPays.Size = New System.Drawing.Size(230, 20)
+        Me.TextSctPays.Size = New System.Drawing.Size(220, 20)
         Me.TextSctPays.TabIndex = 45
         '
         'LabelSctTitre
@@ -456,10 +456,10 @@ Partial Class bookDetailIMH
         '
         'TextSctTitre
         '
-        Me.TextSctTitre.Location = New System.Drawing.Point(140, 604)
+        Me.TextSctTitre.Location = New System.Drawing.Point(150, 604)
         Me.TextSctTitre.Name = "TextSctTitre"
         Me.TextSctTitre.ReadOnly = True
-        Me.TextSctTitre.Size = New System.Drawing.Size(230, 20)
+        Me.TextSctTitre.Size = New System.Drawing.Size(220, 20)
         Me.TextSctTitre.TabIndex = 47
         '
         'LabelSctFax
@@ -472,10 +472,10 @@ Partial Class bookDetailIMH
         '
         'TextSctFax
         '
-        Me.TextSctFax.Location = New System.Drawing.Point(140, 630)
+        Me.TextSctFax.Location = New System.Drawing.Point(150, 630)
         Me.TextSctFax.Name = "TextSctFax"
         Me.TextSctFax.ReadOnly = True
-        Me.TextSctFax.Size = New System.Drawing.Size(230, 20)
+        Me.TextSctFax.Size = New System.Drawing.Size(220, 20)
         Me.TextSctFax.TabIndex = 49
         '
         'LabelSctBipeur
@@ -488,10 +488,10 @@ Partial Class bookDetailIMH
         '
         'TextSctBipeur
         '
-        Me.TextSctBipeur.Location = New System.Drawing.Point(140, 656)
+        Me.TextSctBipeur.Location = New System.Drawing.Point(150, 656)
         Me.TextSctBipeur.Name = "TextSctBipeur"
         Me.TextSctBipeur.ReadOnly = True
-        Me.TextSctBipeur.Size = New System.Drawing.Size(230, 20)
+        Me.TextSctBipeur.Size = New System.Drawing.Size(220, 20)
         Me.TextSctBipeur.TabIndex = 51
         '
         'LabelSctWeb
@@ -504,10 +504,10 @@ Partial Class bookDetailIMH
         '
         'TextSctWeb
         '
-        Me.TextSctWeb.Location = New System.Drawing.Point(140, 682)
+        Me.TextSctWeb.Location = New System.Drawing.Point(150, 682)
         Me.TextSctWeb.Name = "TextSctWeb"
         Me.TextSctWeb.ReadOnly = True
-        Me.TextSctWeb.Size = New System.Drawing.Size(230, 20)
+        Me.TextSctWeb.Size = New System.Drawing.Size(220, 20)
         Me.TextSctWeb.TabIndex = 53
         '
         'bookDetailIMH
