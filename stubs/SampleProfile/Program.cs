@@ -33,7 +33,7 @@ class Contact
     public string Display { get { return First + " " + Last; } }
 }
 
-static class Program
+public static class Program
 {
     // Lower case: Mono's registry gives key names back in lower case, and the program builds the
     // identity's folder path from that name.
@@ -60,7 +60,7 @@ static class Program
         new Contact { First = "Carla", Last = "Diaz", Email = "carla.diaz@example.org", Phone = "", Mobile = "555-0101", City = "Lyon", Company = "", Notes = "" },
         new Contact { First = "Dan", Last = "Wu", Email = "dan.wu@example.net", Phone = "555-0102", Mobile = "", City = "", Company = "", Notes = "Removed.", Deleted = true } };
 
-    static int Main(string[] args)
+    public static int Main(string[] args)
     {
         if (args.Length != 1) { Console.Error.WriteLine("usage: SampleProfile.exe <folder>"); return 1; }
         string root = Path.GetFullPath(args[0]);
