@@ -88,11 +88,11 @@ Public Class NeedRegistration
     End Sub
 
     ''' <summary>
-    ''' Process.Start with a URL opens it in the user's default browser.
+    ''' The system's URL opener (xdg-open) opens the address in the user's default browser.
     ''' </summary>
     Private Sub ButtonBuy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonBuy.Click
         'open the purchase page
-        System.Diagnostics.Process.Start("http://www.vendor.example/app/?tag=imbp_buynow")
+        System.Diagnostics.Process.Start("xdg-open", "http://www.vendor.example/app/?tag=imbp_buynow")
 
     End Sub
 

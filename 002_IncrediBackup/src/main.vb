@@ -68,6 +68,6 @@ Public Class main
 
     ''' <summary>Opens the same purchase page as the trial notice's buy button.</summary>
     Private Sub BuyNowToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BuyNowToolStripMenuItem.Click
-        System.Diagnostics.Process.Start("http://www.vendor.example/app/?tag=imbp_buynow")
+        System.Diagnostics.Process.Start("xdg-open", "http://www.vendor.example/app/?tag=imbp_buynow")
     End Sub
 End Class
