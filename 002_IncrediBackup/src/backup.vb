@@ -137,7 +137,7 @@ Public Class backup
         If StepInt = 1 Then
             currentUser = List1.SelectedIndex
             currentUserString = List1.SelectedItem.ToString()
-            currentUserID = main.mAccounts.mesComptesMail(currentUser).id
+            currentUserID = main.mAccounts.mesComptesMail.Where(Function(a) CheckifIdentityIsValid(a.id)).ElementAt(currentUser).id
         End If
 
         If StepInt = 2 Then
@@ -322,7 +322,7 @@ Public Class backup
             SetAddProgressBars()
             ' The identity's files go under Identities\Identity in the archive, whatever the
             ' identity ID is, including subfolders.
-            zip.UpdateSelectedFiles("*.*", folderidentity, "Identities\Identity", True)
+            zip.UpdateSelectedFiles("*.*", Path.GetFullPath(folderidentity), "Identities\Identity", True)
 
             For i = 0 To listfolderT.Length - 1
                 Currentfolder = internalBackupData & listfolderT(i)
@@ -330,7 +330,7 @@ Public Class backup
 
                     ' Content folders are stored under Content\<folder>, leaving out the five
                     ' named .ims files.
-                    zip.UpdateSelectedFiles("name != im2.ims and name != premium.ims and name != authentic_wood.ims and name != frosted.ims and name != 3d_effects.ims", Currentfolder, "Content\" & listfolderT(i), True)
+                    zip.UpdateSelectedFiles("name != im2.ims and name != premium.ims and name != authentic_wood.ims and name != frosted.ims and name != 3d_effects.ims", Path.GetFullPath(Currentfolder), "Content\" & listfolderT(i), True)
 
                 End If
             Next
