@@ -5,7 +5,7 @@
 Public Class OpenZipFolder
 
     Private Sub OpenZipFolder_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        TextZipLocation.Text = ZipLocation
+        TextZipLocation.Text = System.IO.Path.GetFullPath(ZipLocation)
     End Sub
 
     ''' <summary>
