@@ -1,0 +1,103 @@
+''' <summary>The backup wizard, driven through its own handlers on the sample profile.</summary>
+Public Class BackupTests
+    Inherits ProfileTest
+
+    Private Const TrialKey As String = "HKEY_CURRENT_USER\Software\IE\Krnl386"
+    Private ReadOnly trialCount As Object = Registry.GetValue(TrialKey, "func1", Nothing)
+
+    Public Overrides Sub Dispose()
+        If trialCount Is Nothing Then
+            Registry.CurrentUser.OpenSubKey("Software\IE\Krnl386", True)?.DeleteValue("func1", False)
+        Else
+            Registry.SetValue(TrialKey, "func1", trialCount)
+        End If
+        MyBase.Dispose()
+    End Sub
+
+    Private Shared Sub Run(ByVal form As Object, ByVal name As String)
+        form.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, New Object() {Nothing, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Backs up the identity at index in the wizard's list into outFolder: pick, Next, folder, Next,
+    ''' then pumps messages until the save thread ends, closing the dialogs it opens. Returns the archive's path.
+    ''' </summary>
+    Protected Function Backup(ByVal index As Integer, ByVal outFolder As String) As String
+        Dim before As String() = Directory.GetFiles(outFolder, "*.ibk")
+        ' Mono keeps the values of a key opened as "Software\Incredimail\" (as the program does) after
+        ' an earlier test deleted it: the data folder is set again through that path.
+        Registry.CurrentUser.OpenSubKey(KeyPath & "\", True).SetValue("ApplicationPath", folder)
+        Using wizard As IncrediBackup.backup = BackupTests.Wizard(), closer As New Timer With {.Interval = 50}
+            wizard.Show()
+            CType(wizard.Controls.Find("List1", True)(0), ListBox).SelectedIndex = index
+            Run(wizard, "Button2_Click")
+            CObj(wizard.Controls.Find("explorerdir1", True)(0).Controls(0)).SelectedFolder = outFolder
+            Run(wizard, "Button2_Click")
+            AddHandler closer.Tick, Sub() Array.ForEach(Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToArray(), Sub(f) f.Close())
+            closer.Start()
+            Dim worker As Threading.Thread = wizard.GetType().GetField("_workerThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(wizard)
+            Do While worker.IsAlive : Application.DoEvents() : Loop
+            Application.DoEvents()
+        End Using
+        Return Directory.GetFiles(outFolder, "*.ibk").Except(before).Single()
+    End Function
+
+    Private Shared Function Wizard() As IncrediBackup.backup
+        Dim form As New IncrediBackup.backup
+        form.initialisation()
+        Return form
+    End Function
+
+    <Fact>
+    Public Sub BackupArchivesTheChosenIdentityItsRegistryAndContent()
+        LaySampleProfile()
+        Const Bruno As String = "{5a3f0c11-2b7e-4d19-9c41-0000000000b2}"
+        Registry.SetValue("HKEY_CURRENT_USER\" & KeyPath & "\Identities\" & Bruno, "Blob", New Byte() {7, 255}, RegistryValueKind.Binary)
+        Directory.CreateDirectory(Path.Combine(folder, "Skins"))
+        File.WriteAllText(Path.Combine(folder, "Skins", "premium.ims"), "left out")
+        File.WriteAllText(Path.Combine(folder, "Skins", "mine.ims"), "kept")
+        Dim zipPath As String = Backup(1, folder)
+        Assert.Equal(Path.Combine(folder, Now.ToString("yyyy-MM-dd") & "- IncrediBackup - Bruno Keller.ibk"), zipPath)
+        Using zip As Ionic.Zip.ZipFile = Ionic.Zip.ZipFile.Read(zipPath)
+            Dim names As String() = zip.EntryFileNames.ToArray()
+            Assert.Contains("Identities/Identity/Message Store/Inbox.imh", names)
+            Assert.Contains("Content/Skins/mine.ims", names)
+            Assert.DoesNotContain("Content/Skins/premium.ims", names)
+            Dim details As New MemoryStream
+            zip("Identities/Identity/RegDetails.txt").Extract(details)
+            Dim lines As String() = Text.Encoding.Default.GetString(details.ToArray()).Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
+            Assert.Equal(Bruno, lines(0))
+            Assert.Equal(New String() {"Blob", "3", "2", "7", "255"}, lines.Skip(Array.IndexOf(lines, "Blob")).Take(5).ToArray())
+            Assert.Contains(lines, Function(l) l.EndsWith("\accounts_new\{acc-b1}", StringComparison.OrdinalIgnoreCase))
+        End Using
+        Assert.NotNull(Registry.GetValue("HKEY_CURRENT_USER\" & KeyPath & "\Identities\" & Bruno, "IBTime", Nothing))
+    End Sub
+
+    <Fact>
+    Public Sub SecondBackupTheSameDayGetsANumber()
+        LaySampleProfile()
+        Dim first As String = Path.Combine(folder, Now.ToString("yyyy-MM-dd") & "- IncrediBackup - Alice Martin.ibk")
+        File.WriteAllText(first, "earlier")
+        Assert.Equal(first.Replace(".ibk", " (0).ibk"), Backup(0, folder))
+        Assert.Equal("earlier", File.ReadAllText(first))
+    End Sub
+
+    <Fact>
+    Public Sub InvalidIdentityIsNotListed()
+        LaySampleProfile()
+        Using form As IncrediBackup.backup = Wizard()
+            Assert.Equal(New String() {"Alice Martin", "Bruno Keller", "Chloe Petit"}, CType(form.Controls.Find("List1", True)(0), ListBox).Items.Cast(Of String)().ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NextWithoutAFolderStaysOnTheFolderStep()
+        LaySampleProfile()
+        Using form As IncrediBackup.backup = Wizard()
+            CType(form.Controls.Find("List1", True)(0), ListBox).SelectedIndex = 0
+            Run(form, "Button2_Click")
+            Run(form, "Button2_Click")
+            Assert.Equal(2, form.GetType().GetField("StepInt", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form))
+        End Using
+    End Sub
+End Class
