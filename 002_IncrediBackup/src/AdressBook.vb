@@ -143,8 +143,8 @@ Public Class AdressBook
                         mesAddressesDB3(j).TotalSentMsgCounter = res.Item(13)
                         mesAddressesDB3(j).Source = res.Item(14)
                         mesAddressesDB3(j).MatchDisplayName = res.Item(15)
+                        j += 1
                     End If
-                    j += 1
                 End While
                 ' Closing inside the Using block is repeated when the connection is disposed.
                 cnx.Close()

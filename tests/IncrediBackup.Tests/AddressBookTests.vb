@@ -1,0 +1,88 @@
+''' <summary>Address books: read in each format, and extracted to CSV by the wizard's own code.</summary>
+Public Class AddressBookTests
+    Inherits ProfileTest
+
+    Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+    Private Const BobNotes As String = "Met at the fair. Likes tea."
+
+    ''' <summary>The program's default instance of its main window, which the wizard reads the identities from.</summary>
+    Private Shared Function MainWindow() As Object
+        Return GetType(IncrediBackup.main).Assembly.GetType("IncrediBackup.My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing).main
+    End Function
+
+    ''' <summary>
+    ''' Picks the identity at index, Next, the layout's option, then saveBook into a file of the test's
+    ''' folder, closing the dialogs it opens. Returns the file's lines.
+    ''' </summary>
+    Private Function Extract(ByVal index As Integer, ByVal layout As String) As String()
+        Dim outFile As String = Path.Combine(folder, "out.csv")
+        MainWindow().retrieveAccounts()
+        Using wizard As New IncrediBackup.bookextract, closer As New Timer With {.Interval = 50}
+            wizard.initialisation()
+            wizard.List1.SelectedIndex = index
+            GetType(IncrediBackup.bookextract).GetMethod("Button2_Click", Flags).Invoke(wizard, New Object() {Nothing, EventArgs.Empty})
+            CType(wizard.Controls.Find(layout, True)(0), RadioButton).Checked = True
+            GetType(IncrediBackup.bookextract).GetField("myOutFile", Flags).SetValue(wizard, outFile)
+            AddHandler closer.Tick, Sub() Array.ForEach(Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToArray(), Sub(f) f.Close())
+            closer.Start()
+            GetType(IncrediBackup.bookextract).GetMethod("saveBook", Flags).Invoke(wizard, Nothing)
+        End Using
+        MainWindow().Hide()
+        Return File.ReadAllLines(outFile)
+    End Function
+
+    ''' <summary>
+    ''' The sample profile; Mono keeps the values of a key opened as "Software\Incredimail\" (as the
+    ''' program does) after an earlier test deleted it, so the data folder is set again through that path.
+    ''' </summary>
+    Private Sub Lay()
+        LaySampleProfile()
+        Registry.CurrentUser.OpenSubKey(KeyPath & "\", True).SetValue("ApplicationPath", folder)
+    End Sub
+
+    <Theory>
+    <InlineData(0, "Option1", "First name,Middle name,Second name,", "Bob,,Stone,Bob Stone,bob.stone@example.com,,Met at the fair. Likes tea.,1,555-0100,Springfield,,,,,,,,,,,,,,,,,,")>
+    <InlineData(0, "Option2", "First Name;Last Name;Middle Name;Name;", "Bob;Stone;;Stone;Bob Stone;bob.stone@example.com;Springfield;;;;;555-0100;;;;;;;;;;;;;;;;;Met at the fair. Likes tea.")>
+    <InlineData(0, "Option3", "Prénom;Nom" & ChrW(160) & ";Deuxième prénom;Nom;", "Bob;Stone;;Stone;Bob Stone;bob.stone@example.com;Springfield;;;;;555-0100;;;;;;;;;;;;;;;;;Met at the fair. Likes tea.")>
+    <InlineData(3, "Option1", "First name,Middle name,Second name,", "Bob,,Stone,Bob Stone,bob.stone@example.com,,Met at the fair. Likes tea.,1,555-0100,,Springfield,,,,,,,,Stone & Co,,,,,,,,,")>
+    <InlineData(3, "Option2", "First Name;Last Name;Middle Name;Name;", "Bob;Stone;;Stone;Bob Stone;bob.stone@example.com;;Springfield;;;;555-0100;;;;;;;;;;;;;Stone & Co;;;;Met at the fair. Likes tea.")>
+    <InlineData(3, "Option3", "Prénom;Nom" & ChrW(160) & ";Deuxième prénom;Nom;", "Bob;Stone;;Stone;Bob Stone;bob.stone@example.com;;Springfield;;;;555-0100;;;;;;;;;;;;;Stone & Co;;;;Met at the fair. Likes tea.")>
+    Public Sub ExtractionWritesTheHeaderAndOneLinePerContactInHeaderOrder(ByVal index As Integer, ByVal layout As String, ByVal header As String, ByVal bob As String)
+        Lay()
+        Dim lines As String() = Extract(index, layout)
+        Assert.StartsWith(header, lines(0))
+        Assert.Equal(bob, lines(1))
+        Dim separator As Char = If(layout = "Option1", ","c, ";"c)
+        Assert.All(lines, Sub(l) Assert.Equal(lines(0).Split(separator).Length, l.Split(separator).Length))
+        ' Alice's database book holds two contacts; Chloe's older book also the deleted Dan Wu.
+        Assert.Equal(If(index = 0, 3, 4), lines.Length)
+    End Sub
+
+    <Theory>
+    <InlineData(2)>
+    <InlineData(3)>
+    Public Sub OlderBookIsReadInBothRecordWidths(ByVal index As Integer)
+        Lay()
+        Dim book As IncrediBackup.AdressBook = New IncrediBackup.accounts().mesComptesMail(index).myBook
+        Assert.False(book.formatDB3)
+        Assert.Equal(New String() {"Bob Stone", "Carla Diaz", "Dan Wu"}, book.mesAddressesIMH.Select(Function(c) c.NomAffichage).ToArray())
+        Dim bob As IncrediBackup.AdressBook.AddressBookStructIMH = book.mesAddressesIMH(0)
+        Assert.Equal({"Bob", "", "Stone", "bob.stone@example.com", "Met at the fair." & vbCrLf & "Likes tea.", "555-0100", "Springfield", "Stone & Co"},
+                     {bob.Prenom, bob.DeuxiemePrenom, bob.Nom2Famille, bob.mail, bob.Remarques, bob.MonTelephone, bob.MaVille, bob.SctNom})
+        Assert.Equal("555-0101", book.mesAddressesIMH(1).MonPortable)
+        Assert.Equal({False, False, True}, book.mesAddressesIMH.Select(Function(c) c.del).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseRowWithoutEmailIsLeftOut()
+        Lay()
+        Using cnx As New System.Data.SQLite.SQLiteConnection("Data Source=" & Path.Combine(folder, "Identities", "{5a3f0c11-2b7e-4d19-9c41-0000000000a1}", "AddressBook", "AddrBook.db3"))
+            cnx.Open()
+            Dim cmd As New System.Data.SQLite.SQLiteCommand("UPDATE Contacts SET Email = @mail WHERE ContactID = 1", cnx)
+            cmd.Parameters.AddWithValue("@mail", "")
+            cmd.ExecuteNonQuery()
+        End Using
+        Dim book As IncrediBackup.AdressBook = New IncrediBackup.accounts().mesComptesMail(0).myBook
+        Assert.Equal(New String() {"Carla Diaz"}, book.mesAddressesDB3.Select(Function(c) c.DisplayName).ToArray())
+    End Sub
+End Class
