@@ -3,31 +3,42 @@ Public Class AddressBookTests
     Inherits ProfileTest
 
     Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-    Private Const BobNotes As String = "Met at the fair. Likes tea."
 
     ''' <summary>The program's default instance of its main window, which the wizard reads the identities from.</summary>
     Private Shared Function MainWindow() As Object
         Return GetType(IncrediBackup.main).Assembly.GetType("IncrediBackup.My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing).main
     End Function
 
+    Private Shared Function Invoke(ByVal wizard As IncrediBackup.bookextract, ByVal name As String, ByVal ParamArray args As Object()) As Object
+        Return GetType(IncrediBackup.bookextract).GetMethod(name, Flags).Invoke(wizard, args)
+    End Function
+
     ''' <summary>
-    ''' Picks the identity at index, Next, the layout's option, then saveBook into a file of the test's
-    ''' folder, closing the dialogs it opens. Returns the file's lines.
+    ''' Opens the wizard, picks the identity at index and goes Next, then runs stepTwo, closing every
+    ''' dialog that opens meanwhile.
     ''' </summary>
-    Private Function Extract(ByVal index As Integer, ByVal layout As String) As String()
-        Dim outFile As String = Path.Combine(folder, "out.csv")
+    Private Shared Sub AtStepTwo(ByVal index As Integer, ByVal stepTwo As Action(Of IncrediBackup.bookextract))
         MainWindow().retrieveAccounts()
         Using wizard As New IncrediBackup.bookextract, closer As New Timer With {.Interval = 50}
+            wizard.Show()
             wizard.initialisation()
             wizard.List1.SelectedIndex = index
-            GetType(IncrediBackup.bookextract).GetMethod("Button2_Click", Flags).Invoke(wizard, New Object() {Nothing, EventArgs.Empty})
-            CType(wizard.Controls.Find(layout, True)(0), RadioButton).Checked = True
-            GetType(IncrediBackup.bookextract).GetField("myOutFile", Flags).SetValue(wizard, outFile)
+            Invoke(wizard, "Button2_Click", Nothing, EventArgs.Empty)
             AddHandler closer.Tick, Sub() Array.ForEach(Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToArray(), Sub(f) f.Close())
             closer.Start()
-            GetType(IncrediBackup.bookextract).GetMethod("saveBook", Flags).Invoke(wizard, Nothing)
+            stepTwo(wizard)
         End Using
         MainWindow().Hide()
+    End Sub
+
+    ''' <summary>Extracts the identity at index in the layout's option through saveBook; returns the file's lines.</summary>
+    Private Function Extract(ByVal index As Integer, ByVal layout As String) As String()
+        Dim outFile As String = Path.Combine(folder, "out.csv")
+        AtStepTwo(index, Sub(wizard)
+                             CType(wizard.Controls.Find(layout, True)(0), RadioButton).Checked = True
+                             GetType(IncrediBackup.bookextract).GetField("myOutFile", Flags).SetValue(wizard, outFile)
+                             Invoke(wizard, "saveBook")
+                         End Sub)
         Return File.ReadAllLines(outFile)
     End Function
 
@@ -84,5 +95,15 @@ Public Class AddressBookTests
         End Using
         Dim book As IncrediBackup.AdressBook = New IncrediBackup.accounts().mesComptesMail(0).myBook
         Assert.Equal(New String() {"Carla Diaz"}, book.mesAddressesDB3.Select(Function(c) c.DisplayName).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub CancellingTheSaveDialogEndsTheWizardWithoutWriting()
+        Lay()
+        AtStepTwo(0, Sub(wizard)
+                         Invoke(wizard, "Button2_Click", Nothing, EventArgs.Empty)
+                         Assert.False(wizard.Visible)
+                         Assert.Equal("", GetType(IncrediBackup.bookextract).GetField("myOutFile", Flags).GetValue(wizard))
+                     End Sub)
     End Sub
 End Class
