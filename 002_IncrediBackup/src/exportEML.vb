@@ -472,7 +472,7 @@ Public Class exportEML
                                         End If
                                         ' compteur2 becomes the file prefix, so row 5 is written
                                         ' as "00005 - subject.eml".
-                                        openEmail(Msize, MsgPos, Label3.Text, compteur2, ListView1.Items(i).Text, chPath & nomDossier)
+                                        openEmail(MsgPos, Msize, Label3.Text, compteur2, ListView1.Items(i).Text, chPath & nomDossier)
                                         Label9.Text = "Extract progression: " & compteur2.ToString & " / " & maxFolder.ToString
                                         ProgressBar1.Value = compteur2
                                         Application.DoEvents()
@@ -802,7 +802,7 @@ Public Class exportEML
                             MsgBox("This is a demo version. You can only extract 50 mails. Buy the full version to perform entire backups", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, "IncrediBackup")
                             Exit Do
                         End If
-                    Else
+                    End If
                         ' A zero size is skipped because openEmail would otherwise size its buffer
                         ' with an upper bound of -1.
                         If msgSize > 0 Then
@@ -810,7 +810,6 @@ Public Class exportEML
                             ' numbers follow the record's position in the .imh file.
                             openEmail(pttor, msgSize, mySubj, comptFich, Fich, chemOut)
                         End If
-                    End If
                 End If
             End If
         Loop
@@ -1086,6 +1085,7 @@ Public Class exportEML
 
         Dim objWriter As StreamWriter
         objWriter = New StreamWriter(chout2, False, System.Text.Encoding.Default)
+        objWriter.NewLine = vbCrLf
 
         'et le feuilleter ligne par ligne
         Dim compteur As Long
@@ -1132,7 +1132,7 @@ Public Class exportEML
                     OMMReaderFich.Close()
                     'coder la chaine en b64
                     Dim super As String = Convert.ToBase64String(theArrayFich)
-                    objWriter.Write(super)
+                    objWriter.WriteLine(super)
                 End If
             End If
         Loop Until ligneRead Is Nothing
