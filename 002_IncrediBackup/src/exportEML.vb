@@ -464,7 +464,7 @@ Public Class exportEML
                                         Msize = rdr(19).ToString
                                         MsgPos = rdr(17).ToString
                                         If Demo = True Then
-                                            If compteDemo > limite Then
+                                            If compteDemo >= limite Then
                                                 MsgBox("This is a demo version. You can only extract 50 mails. Please puchase the full version to perform entire backups", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, "IncrediBackup - Demo version")
                                                 connexion.Close()
                                                 Exit Sub
