@@ -49,7 +49,7 @@ Public Class ExportTests
         Return w
     End Function
 
-    ''' <summary>Steps 2 to 4 with the sample's folders ticked but untick, the deleted box as given.</summary>
+    ''' <summary>Steps 2 to 4: every folder ticked but untick, the deleted box as given, the output folder picked in the tree.</summary>
     Private Function Export(ByVal w As IncrediBackup.exportEML, ByVal untick As String, ByVal deleted As Boolean) As String
         For Each item As ListViewItem In CType(w.Controls.Find("ListView1", True)(0), ListView).Items
             item.Checked = item.Text <> untick
