@@ -42,15 +42,6 @@ Public Class AddressBookTests
         Return File.ReadAllLines(outFile)
     End Function
 
-    ''' <summary>
-    ''' The sample profile; Mono keeps the values of a key opened as "Software\Incredimail\" (as the
-    ''' program does) after an earlier test deleted it, so the data folder is set again through that path.
-    ''' </summary>
-    Private Sub Lay()
-        LaySampleProfile()
-        Registry.CurrentUser.OpenSubKey(KeyPath & "\", True).SetValue("ApplicationPath", folder)
-    End Sub
-
     <Theory>
     <InlineData(0, "Option1", "First name,Middle name,Second name,", "Bob,,Stone,Bob Stone,bob.stone@example.com,,Met at the fair. Likes tea.,1,555-0100,Springfield,,,,,,,,,,,,,,,,,,")>
     <InlineData(0, "Option2", "First Name;Last Name;Middle Name;Name;", "Bob;Stone;;Stone;Bob Stone;bob.stone@example.com;Springfield;;;;;555-0100;;;;;;;;;;;;;;;;;Met at the fair. Likes tea.")>
@@ -59,7 +50,7 @@ Public Class AddressBookTests
     <InlineData(3, "Option2", "First Name;Last Name;Middle Name;Name;", "Bob;Stone;;Stone;Bob Stone;bob.stone@example.com;;Springfield;;;;555-0100;;;;;;;;;;;;;Stone & Co;;;;Met at the fair. Likes tea.")>
     <InlineData(3, "Option3", "Prénom;Nom" & ChrW(160) & ";Deuxième prénom;Nom;", "Bob;Stone;;Stone;Bob Stone;bob.stone@example.com;;Springfield;;;;555-0100;;;;;;;;;;;;;Stone & Co;;;;Met at the fair. Likes tea.")>
     Public Sub ExtractionWritesTheHeaderAndOneLinePerContactInHeaderOrder(ByVal index As Integer, ByVal layout As String, ByVal header As String, ByVal bob As String)
-        Lay()
+        LaySampleProfile()
         Dim lines As String() = Extract(index, layout)
         Assert.StartsWith(header, lines(0))
         Assert.Equal(bob, lines(1))
@@ -73,7 +64,7 @@ Public Class AddressBookTests
     <InlineData(2)>
     <InlineData(3)>
     Public Sub OlderBookIsReadInBothRecordWidths(ByVal index As Integer)
-        Lay()
+        LaySampleProfile()
         Dim book As IncrediBackup.AdressBook = New IncrediBackup.accounts().mesComptesMail(index).myBook
         Assert.False(book.formatDB3)
         Assert.Equal(New String() {"Bob Stone", "Carla Diaz", "Dan Wu"}, book.mesAddressesIMH.Select(Function(c) c.NomAffichage).ToArray())
@@ -86,7 +77,7 @@ Public Class AddressBookTests
 
     <Fact>
     Public Sub DatabaseRowWithoutEmailIsLeftOut()
-        Lay()
+        LaySampleProfile()
         Using cnx As New System.Data.SQLite.SQLiteConnection("Data Source=" & Path.Combine(folder, "Identities", "{5a3f0c11-2b7e-4d19-9c41-0000000000a1}", "AddressBook", "AddrBook.db3"))
             cnx.Open()
             Dim cmd As New System.Data.SQLite.SQLiteCommand("UPDATE Contacts SET Email = @mail WHERE ContactID = 1", cnx)
@@ -99,7 +90,7 @@ Public Class AddressBookTests
 
     <Fact>
     Public Sub CancellingTheSaveDialogEndsTheWizardWithoutWriting()
-        Lay()
+        LaySampleProfile()
         AtStepTwo(0, Sub(wizard)
                          Invoke(wizard, "Button2_Click", Nothing, EventArgs.Empty)
                          Assert.False(wizard.Visible)

@@ -24,9 +24,6 @@ Public Class BackupTests
     ''' </summary>
     Protected Function Backup(ByVal index As Integer, ByVal outFolder As String) As String
         Dim before As String() = Directory.GetFiles(outFolder, "*.ibk")
-        ' Mono keeps the values of a key opened as "Software\Incredimail\" (as the program does) after
-        ' an earlier test deleted it: the data folder is set again through that path.
-        Registry.CurrentUser.OpenSubKey(KeyPath & "\", True).SetValue("ApplicationPath", folder)
         Using wizard As IncrediBackup.backup = BackupTests.Wizard(), closer As New Timer With {.Interval = 50}
             wizard.Show()
             CType(wizard.Controls.Find("List1", True)(0), ListBox).SelectedIndex = index

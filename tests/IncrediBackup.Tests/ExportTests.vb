@@ -11,19 +11,6 @@ Public Class ExportTests
         Return forms.GetType().GetProperty("main").GetValue(forms)
     End Function
 
-    ''' <summary>
-    ''' Mono caches a key opened as "Software\Incredimail\" (as the program opens it) and keeps its old
-    ''' values after the key is deleted by its name without the backslash and laid out again.
-    ''' </summary>
-    Private Sub ForgetKey()
-        Registry.CurrentUser.DeleteSubKeyTree(KeyPath & "\", False)
-    End Sub
-
-    Public Overrides Sub Dispose()
-        ForgetKey()
-        MyBase.Dispose()
-    End Sub
-
     Private Shared Function Call_(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
         Return target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(target, args)
     End Function
@@ -37,7 +24,6 @@ Public Class ExportTests
 
     ''' <summary>Lays the sample profile and opens the wizard on an identity (step 2, its folder list).</summary>
     Private Function Wizard(ByVal identity As String, ByVal demo As Boolean) As IncrediBackup.exportEML
-        ForgetKey()
         LaySampleProfile()
         Directory.CreateDirectory(output)
         MainWindow().mAccounts = New IncrediBackup.accounts

@@ -41,6 +41,9 @@ Public MustInherit Class ProfileTest
     ''' </summary>
     Protected Sub LaySampleProfile()
         Assert.Equal(0, Global.Program.Main(New String() {folder}))
+        ' Mono keeps the values of a key opened as "Software\Incredimail\" (as the program opens it)
+        ' after an earlier test deleted it: the data folder is set again through that path.
+        Registry.CurrentUser.OpenSubKey(KeyPath & "\", True).SetValue("ApplicationPath", folder)
     End Sub
 
     ''' <summary>

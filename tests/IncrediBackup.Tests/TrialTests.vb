@@ -41,6 +41,7 @@ Public Class TrialTests
     ''' </summary>
     Private Function Start() As IncrediBackup.main
         Dim forms As Object = GetType(IncrediBackup.main).Assembly.GetType("IncrediBackup.My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        forms.main = Nothing ' a window another test left loaded would not run its Load again
         Dim window As IncrediBackup.main = forms.main
         answerer.Start()
         window.Show()
