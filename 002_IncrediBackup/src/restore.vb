@@ -28,6 +28,8 @@ Public Class restore
     Private cheminSortie As String
 
     Private mcancel As Boolean = False
+    ' The ids of the identities listed in List1 after its first line, in list order.
+    Private listIds As New List(Of String)
 
 
     Public Sub initialisation()
@@ -35,6 +37,7 @@ Public Class restore
         My.Forms.main.retrieveAccounts()
 
         List1.Items.Clear()
+        listIds.Clear()
 
         'remise à 0
         Me._saveCanceled = False
@@ -74,7 +77,7 @@ Public Class restore
             bind = My.Forms.main.mAccounts.mesComptesMail(idAccind).id.ToString
 
             'Do not add unexisting Identities. They do not contain accountsAll
-            If Me.CheckifIdentityIsValid(bind) Then List1.Items.Add(My.Forms.main.mAccounts.mesComptesMail(idAccind).identity)
+            If Me.CheckifIdentityIsValid(bind) Then List1.Items.Add(My.Forms.main.mAccounts.mesComptesMail(idAccind).identity) : listIds.Add(bind)
 
         Next idAccind
         Button2_Click(Me, EventArgs.Empty)
@@ -149,7 +152,7 @@ Public Class restore
             nSelectedIndex = List1.SelectedIndex
 
             If nSelectedIndex <> 0 Then
-                currentUserID = My.Forms.main.mAccounts.mesComptesMail(currentUser - 1).id
+                currentUserID = listIds(currentUser - 1)
                 Dim resultat As New Integer
                 Dim Reponse As String = ""
                 Reponse = String.Format(GetLangString("RestoreExistingWarn"), currentUserString, currentUserString)
@@ -258,7 +261,8 @@ Public Class restore
 
                 Dim possibleId As System.Guid = System.Guid.NewGuid()
                 Dim tempString As String = "{" & possibleId.ToString() & "}"
-                sChosenResotreIndetityGUID = tempString.ToUpper
+                ' Lower case, as Mono's registry gives back key names, so the folder matches the id read back.
+                sChosenResotreIndetityGUID = tempString.ToLower
 
             Else
                 'Restore over existing Identity

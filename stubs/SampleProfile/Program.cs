@@ -89,6 +89,9 @@ public static class Program
         MailStore(root, IdDb3, "alice@example.com", true, false);
         MailStore(root, IdImh, "bruno@example.com", false, true);
         MailStore(root, IdOld, "chloe@example.net", false, false);
+        // One of the client's content folders, which the backup stores as Content\Skins.
+        Directory.CreateDirectory(Path.Combine(root, "Skins"));
+        File.WriteAllText(Path.Combine(root, "Skins", "Blue.ims"), "sample skin");
         string book = Dir(root, IdDb3, "AddressBook");
         Db3(Path.Combine(book, "AddrBook.db3"), c =>
         {
