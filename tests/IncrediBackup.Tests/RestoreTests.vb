@@ -31,15 +31,6 @@ Public Class RestoreTests
         End Using
     End Sub
 
-    ''' <summary>
-    ''' The sample profile, its folder also set through the path the program reads it by (ending in
-    ''' "\"), which Mono's registry keeps apart and would give the last test's folder back through.
-    ''' </summary>
-    Private Sub Lay()
-        LaySampleProfile()
-        Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(KeyPath & "\", True) : key.SetValue("ApplicationPath", folder) : End Using
-    End Sub
-
     Private Shared Function Member(ByVal form As Form, ByVal name As String) As Reflection.FieldInfo
         Return form.GetType().GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
     End Function
@@ -92,7 +83,7 @@ Public Class RestoreTests
 
     <Fact>
     Public Sub BackupThenRestoreAsNewIdentityGivesAFreshIdentityWithItsFilesAndValues()
-        Lay()
+        LaySampleProfile()
         Dim outFolder As String = Directory.CreateDirectory(Path.Combine(folder, "out")).FullName
         Using wizard As New IncrediBackup.backup : Drive(wizard, 0, Nothing, outFolder) : End Using
         Using wizard As New IncrediBackup.restore : Drive(wizard, 0, Directory.GetFiles(outFolder, "*.ibk").Single()) : End Using
@@ -112,7 +103,7 @@ Public Class RestoreTests
 
     <Fact>
     Public Sub RestoreOverTheChosenIdentityReplacesItsFolderAndKeepsTheOld()
-        Lay()
+        LaySampleProfile()
         ' The list: new identity, Alice, Bruno, Chloe (the invalid Archive, sorted before Bruno, is left out).
         Using wizard As New IncrediBackup.restore
             Drive(wizard, 3, Archive("Identities/Identity/RegDetails.txt", "Identities/Identity/Message Store/Containers.db", "Content/Skins/Blue.ims"))
@@ -124,7 +115,7 @@ Public Class RestoreTests
 
     <Fact>
     Public Sub ArchiveWithAnEntryOutsideTheDataFolderEndsInTheCorruptedMessageAndWritesNothing()
-        Lay()
+        LaySampleProfile()
         Using wizard As New IncrediBackup.restore
             Drive(wizard, 0, Archive("Identities/Identity/RegDetails.txt", "../outside.txt"))
         End Using
