@@ -30,6 +30,11 @@ Public Class main
         retrieveAccounts()
     End Sub
 
+    ''' <summary>A wizard shows this window again when it ends: what it changed, such as a restored identity, is listed.</summary>
+    Private Sub main_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        If Visible AndAlso mAccounts IsNot Nothing Then retrieveAccounts()
+    End Sub
+
     Private Sub main_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' The trial notice greets every start in trial mode.
         If Demo Then NeedRegistration.ShowDialog()

@@ -4,11 +4,6 @@ Public Class AddressBookTests
 
     Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
 
-    ''' <summary>The program's default instance of its main window, which the wizard reads the identities from.</summary>
-    Private Shared Function MainWindow() As Object
-        Return GetType(IncrediBackup.main).Assembly.GetType("IncrediBackup.My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing).main
-    End Function
-
     Private Shared Function Invoke(ByVal wizard As IncrediBackup.bookextract, ByVal name As String, ByVal ParamArray args As Object()) As Object
         Return GetType(IncrediBackup.bookextract).GetMethod(name, Flags).Invoke(wizard, args)
     End Function

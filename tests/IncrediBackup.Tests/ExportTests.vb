@@ -5,12 +5,6 @@ Public Class ExportTests
     Private ReadOnly output As String = Path.Combine(folder, "out")
     Private ReadOnly app As Reflection.Assembly = GetType(IncrediBackup.main).Assembly
 
-    ''' <summary>The program's default main window, which the wizard reads and shows again at the end.</summary>
-    Private Function MainWindow() As IncrediBackup.main
-        Dim forms As Object = app.GetType("IncrediBackup.My.MyProject").GetProperty("Forms", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)
-        Return forms.GetType().GetProperty("main").GetValue(forms)
-    End Function
-
     Private Shared Function Call_(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
         Return target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(target, args)
     End Function

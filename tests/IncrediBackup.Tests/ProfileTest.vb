@@ -35,6 +35,15 @@ Public MustInherit Class ProfileTest
         Next
     End Sub
 
+    ''' <summary>The program's own forms (My.Forms): its main window is the one the wizards read and show again.</summary>
+    Protected Shared Function ProgramForms() As Object
+        Return GetType(IncrediBackup.main).Assembly.GetType("IncrediBackup.My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+    End Function
+
+    Protected Shared Function MainWindow() As IncrediBackup.main
+        Return ProgramForms().main
+    End Function
+
     ''' <summary>
     ''' Lays out the sample profile of stubs/SampleProfile in the test's folder: Alice Martin
     ''' (database format), Bruno Keller and Chloe Petit (older formats), Archive (invalid).

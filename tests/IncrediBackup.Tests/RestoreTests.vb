@@ -58,6 +58,7 @@ Public Class RestoreTests
             ElseIf zipPath IsNot Nothing Then
                 Member(wizard, "myOutZip").SetValue(wizard, zipPath)
                 Member(wizard, "StepInt").SetValue(wizard, 3)
+                MainWindow().Visible = False ' hidden while the wizard runs, as the Restore button leaves it
                 wizard.GetType().GetMethod("affichePanel", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wizard, Nothing)
             End If
             Dim worker As Threading.Thread = Member(wizard, "_workerThread").GetValue(wizard)
@@ -87,6 +88,8 @@ Public Class RestoreTests
         Dim outFolder As String = Directory.CreateDirectory(Path.Combine(folder, "out")).FullName
         Using wizard As New IncrediBackup.backup : Drive(wizard, 0, Nothing, outFolder) : End Using
         Using wizard As New IncrediBackup.restore : Drive(wizard, 0, Directory.GetFiles(outFolder, "*.ibk").Single()) : End Using
+        ' The main window, shown again, lists the restored identity.
+        Assert.Contains("Restored Identity", CType(MainWindow().Controls.Find("ListIdentities", True)(0), ListBox).Items.Cast(Of String)())
 
         Assert.Contains("OpenImAfterRestore", dialogs)
         Dim identities As IncrediBackup.AccountHeader() = New IncrediBackup.accounts().mesComptesMail

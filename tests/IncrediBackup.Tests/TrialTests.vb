@@ -40,7 +40,7 @@ Public Class TrialTests
     ''' registration code changes; a new one once the last is disposed); its trial notice is answered meanwhile.
     ''' </summary>
     Private Function Start() As IncrediBackup.main
-        Dim forms As Object = GetType(IncrediBackup.main).Assembly.GetType("IncrediBackup.My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        Dim forms As Object = ProgramForms()
         forms.main = Nothing ' a window another test left loaded would not run its Load again
         Dim window As IncrediBackup.main = forms.main
         answerer.Start()
