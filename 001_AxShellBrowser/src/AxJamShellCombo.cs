@@ -32,7 +32,7 @@ namespace AxShellBrowser
         /// The connection-point handle used to detach the event sink. It is null if CreateSink
         /// never completed.
         /// </summary>
-        private System.Windows.Forms.AxHost.ConnectionPointCookie cookie;
+        private AxHost.ConnectionPointCookie cookie;
 
 
         /// <summary>
@@ -1134,7 +1134,7 @@ namespace AxShellBrowser
                 // events can only be wired once that field is set. The cookie kept here is what
                 // DetachSink later disconnects; overwriting it without disconnecting would leave
                 // the earlier sink attached to the control.
-                cookie = new System.Windows.Forms.AxHost.ConnectionPointCookie(ocx, eventMulticaster, typeof(ShellBrowser.IJamShellComboXEvents));
+                cookie = new AxHost.ConnectionPointCookie(ocx, eventMulticaster, typeof(ShellBrowser.IJamShellComboXEvents));
             }
             catch (Exception)
             {
