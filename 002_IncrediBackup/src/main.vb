@@ -27,12 +27,11 @@ Public Class main
         If LicenceAuthority.IsLicensed() Then securityLoad()
         Nb_Backup = CInt(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\IE\Krnl386", "func1", 0))
         Nb_Restore = CInt(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\IE\Krnl386", "func2", 0))
-        retrieveAccounts()
     End Sub
 
-    ''' <summary>A wizard shows this window again when it ends: what it changed, such as a restored identity, is listed.</summary>
+    ''' <summary>The identities are listed each time this window shows: at start, and when a wizard ends, with what it changed, such as a restored identity.</summary>
     Private Sub main_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
-        If Visible AndAlso mAccounts IsNot Nothing Then retrieveAccounts()
+        If Visible Then retrieveAccounts()
     End Sub
 
     Private Sub main_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
