@@ -2,26 +2,20 @@
 Public Class AddressBookTests
     Inherits ProfileTest
 
-    Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-
-    Private Shared Function Invoke(ByVal wizard As IncrediBackup.bookextract, ByVal name As String, ByVal ParamArray args As Object()) As Object
-        Return GetType(IncrediBackup.bookextract).GetMethod(name, Flags).Invoke(wizard, args)
-    End Function
-
     ''' <summary>
     ''' Opens the wizard, picks the identity at index and goes Next, then runs stepTwo, closing every
     ''' dialog that opens meanwhile.
     ''' </summary>
     Private Shared Sub AtStepTwo(ByVal index As Integer, ByVal stepTwo As Action(Of IncrediBackup.bookextract))
         MainWindow().retrieveAccounts()
-        Using wizard As New IncrediBackup.bookextract, closer As New Timer With {.Interval = 50}
+        Using wizard As New IncrediBackup.bookextract
             wizard.Show()
             wizard.initialisation()
             wizard.List1.SelectedIndex = index
-            Invoke(wizard, "Button2_Click", Nothing, EventArgs.Empty)
-            AddHandler closer.Tick, Sub() Array.ForEach(Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToArray(), Sub(f) f.Close())
-            closer.Start()
-            stepTwo(wizard)
+            ClickNext(wizard)
+            Using DialogCloser()
+                stepTwo(wizard)
+            End Using
         End Using
         MainWindow().Hide()
     End Sub
@@ -31,8 +25,8 @@ Public Class AddressBookTests
         Dim outFile As String = Path.Combine(folder, "out.csv")
         AtStepTwo(index, Sub(wizard)
                              CType(wizard.Controls.Find(layout, True)(0), RadioButton).Checked = True
-                             GetType(IncrediBackup.bookextract).GetField("myOutFile", Flags).SetValue(wizard, outFile)
-                             Invoke(wizard, "saveBook")
+                             PrivateField(wizard, "myOutFile").SetValue(wizard, outFile)
+                             CallPrivate(wizard, "saveBook")
                          End Sub)
         Return File.ReadAllLines(outFile)
     End Function
@@ -87,9 +81,9 @@ Public Class AddressBookTests
     Public Sub CancellingTheSaveDialogEndsTheWizardWithoutWriting()
         LaySampleProfile()
         AtStepTwo(0, Sub(wizard)
-                         Invoke(wizard, "Button2_Click", Nothing, EventArgs.Empty)
+                         ClickNext(wizard)
                          Assert.False(wizard.Visible)
-                         Assert.Equal("", GetType(IncrediBackup.bookextract).GetField("myOutFile", Flags).GetValue(wizard))
+                         Assert.Equal("", PrivateField(wizard, "myOutFile").GetValue(wizard))
                      End Sub)
     End Sub
 End Class

@@ -2,39 +2,21 @@
 Public Class BackupTests
     Inherits ProfileTest
 
-    Private Const TrialKey As String = "HKEY_CURRENT_USER\Software\IE\Krnl386"
-    Private ReadOnly trialCount As Object = Registry.GetValue(TrialKey, "func1", Nothing)
-
-    Public Overrides Sub Dispose()
-        If trialCount Is Nothing Then
-            Registry.CurrentUser.OpenSubKey("Software\IE\Krnl386", True)?.DeleteValue("func1", False)
-        Else
-            Registry.SetValue(TrialKey, "func1", trialCount)
-        End If
-        MyBase.Dispose()
-    End Sub
-
-    Private Shared Sub Run(ByVal form As Object, ByVal name As String)
-        form.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, New Object() {Nothing, EventArgs.Empty})
-    End Sub
-
     ''' <summary>
     ''' Backs up the identity at index in the wizard's list into outFolder: pick, Next, folder, Next,
     ''' then pumps messages until the save thread ends, closing the dialogs it opens. Returns the archive's path.
     ''' </summary>
     Protected Function Backup(ByVal index As Integer, ByVal outFolder As String) As String
         Dim before As String() = Directory.GetFiles(outFolder, "*.ibk")
-        Using wizard As IncrediBackup.backup = BackupTests.Wizard(), closer As New Timer With {.Interval = 50}
+        Using wizard As IncrediBackup.backup = BackupTests.Wizard()
             wizard.Show()
             CType(wizard.Controls.Find("List1", True)(0), ListBox).SelectedIndex = index
-            Run(wizard, "Button2_Click")
+            ClickNext(wizard)
             CObj(wizard.Controls.Find("explorerdir1", True)(0).Controls(0)).SelectedFolder = outFolder
-            Run(wizard, "Button2_Click")
-            AddHandler closer.Tick, Sub() Array.ForEach(Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToArray(), Sub(f) f.Close())
-            closer.Start()
-            Dim worker As Threading.Thread = wizard.GetType().GetField("_workerThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(wizard)
-            Do While worker.IsAlive : Application.DoEvents() : Loop
-            Application.DoEvents()
+            ClickNext(wizard)
+            Using DialogCloser()
+                AwaitWorker(wizard)
+            End Using
         End Using
         Return Directory.GetFiles(outFolder, "*.ibk").Except(before).Single()
     End Function
@@ -92,9 +74,9 @@ Public Class BackupTests
         LaySampleProfile()
         Using form As IncrediBackup.backup = Wizard()
             CType(form.Controls.Find("List1", True)(0), ListBox).SelectedIndex = 0
-            Run(form, "Button2_Click")
-            Run(form, "Button2_Click")
-            Assert.Equal(2, form.GetType().GetField("StepInt", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form))
+            ClickNext(form)
+            ClickNext(form)
+            Assert.Equal(2, PrivateField(form, "StepInt").GetValue(form))
         End Using
     End Sub
 End Class

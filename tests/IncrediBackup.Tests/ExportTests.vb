@@ -5,17 +5,6 @@ Public Class ExportTests
     Private ReadOnly output As String = Path.Combine(folder, "out")
     Private ReadOnly app As Reflection.Assembly = GetType(IncrediBackup.main).Assembly
 
-    Private Shared Function Call_(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
-        Return target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(target, args)
-    End Function
-
-    ''' <summary>Closes the dialogs the end of an export opens (its message, the trial notice).</summary>
-    Private Shared Sub CloseDialogs(ByVal sender As Object, ByVal e As EventArgs)
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            If f.Modal Then f.Close()
-        Next
-    End Sub
-
     ''' <summary>Lays the sample profile and opens the wizard on an identity (step 2, its folder list).</summary>
     Private Function Wizard(ByVal identity As String, ByVal demo As Boolean) As IncrediBackup.exportEML
         LaySampleProfile()
@@ -25,7 +14,7 @@ Public Class ExportTests
         Dim w As New IncrediBackup.exportEML
         w.initialisation()
         CType(w.Controls.Find("List1", True)(0), ListBox).SelectedItem = identity
-        Call_(w, "Button2_Click", Nothing, EventArgs.Empty)
+        ClickNext(w)
         Return w
     End Function
 
@@ -35,12 +24,12 @@ Public Class ExportTests
             item.Checked = item.Text <> untick
         Next
         CType(w.Controls.Find("Checkdeleted", True)(0), CheckBox).Checked = deleted
-        Call_(w, "Button2_Click", Nothing, EventArgs.Empty)
+        ClickNext(w)
         Dim tree As Object = w.Controls.Find("explorerdir1", True)(0).Controls(0)
         tree.SelectedFolder = output
-        Using closer As New Timer With {.Interval = 100, .Enabled = True}
-            AddHandler closer.Tick, AddressOf CloseDialogs
-            Call_(w, "Button2_Click", Nothing, EventArgs.Empty)
+        ' The end of an export opens its message, and in trial mode the trial notice.
+        Using DialogCloser()
+            ClickNext(w)
         End Using
         Return Path.Combine(output, Today.ToString("yyyy-MM-dd") & " - Incredimail EML - " & w.Controls.Find("List1", True)(0).Text)
     End Function
@@ -61,7 +50,7 @@ Public Class ExportTests
         Assert.StartsWith("From: Bob Stone <bob.stone@example.com>" & vbCrLf, File.ReadAllText(Path.Combine(done, "Inbox", "00003 - Dejeuner vendredi.eml")))
         w.initialisation()
         CType(w.Controls.Find("List1", True)(0), ListBox).SelectedItem = "Alice Martin"
-        Call_(w, "Button2_Click", Nothing, EventArgs.Empty)
+        ClickNext(w)
         Assert.True(Directory.Exists(Export(w, "", False) & " (0)"))
     End Sub
 
@@ -106,7 +95,7 @@ Public Class ExportTests
         Dim mark As String = "----------[%ImFilePath%]----------"
         Dim raw As String = "Subject: x" & vbCrLf & mark & "report.txt" & vbCrLf & mark & "..\Inbox.imm" & vbCrLf & mark & "../Inbox.imm" & vbCrLf & "end" & vbCrLf
         File.WriteAllText(Path.Combine(store, "Test.imm"), raw)
-        Call_(w, "openEmail", "0", raw.Length.ToString, "x", 7, "Test", output)
+        CallPrivate(w, "openEmail", "0", raw.Length.ToString, "x", 7, "Test", output)
         Dim report As String = Convert.ToBase64String(File.ReadAllBytes(Path.Combine(store, "Attachments", "report.txt")))
         Assert.Equal("Subject: x" & vbCrLf & report & vbCrLf & "end" & vbCrLf & vbCrLf, File.ReadAllText(Path.Combine(output, "00007 - x.eml")))
     End Sub

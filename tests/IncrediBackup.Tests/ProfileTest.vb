@@ -12,6 +12,8 @@ Public MustInherit Class ProfileTest
     Private Const SavedPath As String = "Software\Incredimail.TestsSaved"
     Private ReadOnly hadKey As Boolean
     Protected ReadOnly folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    Private ReadOnly backups As Object = Registry.GetValue("HKEY_CURRENT_USER\Software\IE\Krnl386", "func1", Nothing)
+    Private ReadOnly restores As Object = Registry.GetValue("HKEY_LOCAL_MACHINE\Software\IE\Krnl386", "func2", Nothing)
 
     Protected Sub New()
         Dim existing As RegistryKey = Registry.CurrentUser.OpenSubKey(KeyPath)
@@ -21,6 +23,8 @@ Public MustInherit Class ProfileTest
     End Sub
 
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        PutCounter(Registry.CurrentUser, "func1", backups)
+        PutCounter(Registry.LocalMachine, "func2", restores)
         Registry.CurrentUser.DeleteSubKeyTree(KeyPath, False)
         If hadKey Then CopyKey(Registry.CurrentUser.OpenSubKey(SavedPath), Registry.CurrentUser.CreateSubKey(KeyPath)) : Registry.CurrentUser.DeleteSubKeyTree(SavedPath)
         Directory.Delete(folder, True)
@@ -43,6 +47,46 @@ Public MustInherit Class ProfileTest
     Protected Shared Function MainWindow() As IncrediBackup.main
         Return ProgramForms().main
     End Function
+
+    ''' <summary>Sets (or, for Nothing, removes) a trial counter where the backup (func1) and restore (func2) keep it.</summary>
+    Protected Shared Sub PutCounter(ByVal root As RegistryKey, ByVal name As String, ByVal value As Object)
+        Using key As RegistryKey = root.CreateSubKey("Software\IE\Krnl386")
+            If value Is Nothing Then key.DeleteValue(name, False) Else key.SetValue(name, value)
+        End Using
+    End Sub
+
+    Protected Shared Function PrivateField(ByVal target As Object, ByVal name As String) As Reflection.FieldInfo
+        Return target.GetType().GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+    End Function
+
+    Protected Shared Function CallPrivate(ByVal target As Object, ByVal name As String, ByVal ParamArray args As Object()) As Object
+        Return target.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, args)
+    End Function
+
+    ''' <summary>Clicks a wizard's Next button (Button2 in every wizard).</summary>
+    Protected Shared Sub ClickNext(ByVal wizard As Form)
+        CallPrivate(wizard, "Button2_Click", Nothing, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>A started timer that closes every modal dialog as it comes up, noting its kind in closed if given.</summary>
+    Protected Shared Function DialogCloser(Optional ByVal closed As List(Of String) = Nothing) As Timer
+        Dim closer As New Timer With {.Interval = 50}
+        AddHandler closer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToArray()
+                                        If closed IsNot Nothing Then closed.Add(f.GetType().Name)
+                                        f.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        Return closer
+    End Function
+
+    ''' <summary>Pumps messages until the wizard's worker thread (backup, restore) has ended.</summary>
+    Protected Shared Sub AwaitWorker(ByVal wizard As Form)
+        Dim worker As Threading.Thread = PrivateField(wizard, "_workerThread").GetValue(wizard)
+        Do While worker IsNot Nothing AndAlso worker.IsAlive : Application.DoEvents() : Loop
+        Application.DoEvents()
+    End Sub
 
     ''' <summary>
     ''' Lays out the sample profile of stubs/SampleProfile in the test's folder: Alice Martin

@@ -8,8 +8,6 @@ Public Class RestoreTests
     Private Const Alice As String = "{5a3f0c11-2b7e-4d19-9c41-0000000000a1}"
     Private Const Bruno As String = "{5a3f0c11-2b7e-4d19-9c41-0000000000b2}"
     Private Const Chloe As String = "{5a3f0c11-2b7e-4d19-9c41-0000000000c3}"
-    Private ReadOnly backups As Object = Registry.GetValue("HKEY_CURRENT_USER\Software\IE\Krnl386", "func1", Nothing)
-    Private ReadOnly restores As Object = Registry.GetValue("HKEY_LOCAL_MACHINE\Software\IE\Krnl386", "func2", Nothing)
     ''' <summary>The kinds of the modal dialogs closed, in order.</summary>
     Private ReadOnly dialogs As New List(Of String)
 
@@ -19,51 +17,27 @@ Public Class RestoreTests
         Environment.SetEnvironmentVariable("IMPCNT_LOG", Path.Combine(folder, "impcnt.log"))
     End Sub
 
-    Public Overrides Sub Dispose()
-        Put(Registry.CurrentUser, "func1", backups)
-        Put(Registry.LocalMachine, "func2", restores)
-        MyBase.Dispose()
-    End Sub
-
-    Private Shared Sub Put(ByVal root As RegistryKey, ByVal name As String, ByVal value As Object)
-        Using key As RegistryKey = root.CreateSubKey("Software\IE\Krnl386")
-            If value Is Nothing Then key.DeleteValue(name, False) Else key.SetValue(name, value)
-        End Using
-    End Sub
-
-    Private Shared Function Member(ByVal form As Form, ByVal name As String) As Reflection.FieldInfo
-        Return form.GetType().GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-    End Function
-
     ''' <summary>
     ''' Shows the wizard at its list, picks index and clicks Next, closing every modal dialog (the
     ''' warning and the file dialog are thus cancelled, after the wizard has noted the identity).
     ''' If zipPath is given, goes on to the last step with that archive and waits for its worker.
     ''' </summary>
     Private Sub Drive(ByVal wizard As Form, ByVal index As Integer, ByVal zipPath As String, Optional ByVal outFolder As String = Nothing)
-        Using closer As New Timer With {.Interval = 50}
-            AddHandler closer.Tick, Sub()
-                                        For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToArray()
-                                            dialogs.Add(f.GetType().Name) : f.Close()
-                                        Next
-                                    End Sub
-            closer.Start()
+        Using DialogCloser(dialogs)
             wizard.Show()
             CallByName(wizard, "initialisation", CallType.Method)
             CType(wizard.Controls.Find("List1", True)(0), ListBox).SelectedIndex = index
-            wizard.GetType().GetMethod("Button2_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wizard, New Object() {Nothing, EventArgs.Empty})
+            ClickNext(wizard)
             If outFolder IsNot Nothing Then
                 CObj(wizard.Controls.Find("explorerdir1", True)(0).Controls(0)).SelectedFolder = outFolder
-                wizard.GetType().GetMethod("Button2_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wizard, New Object() {Nothing, EventArgs.Empty})
+                ClickNext(wizard)
             ElseIf zipPath IsNot Nothing Then
-                Member(wizard, "myOutZip").SetValue(wizard, zipPath)
-                Member(wizard, "StepInt").SetValue(wizard, 3)
+                PrivateField(wizard, "myOutZip").SetValue(wizard, zipPath)
+                PrivateField(wizard, "StepInt").SetValue(wizard, 3)
                 MainWindow().Visible = False ' hidden while the wizard runs, as the Restore button leaves it
-                wizard.GetType().GetMethod("affichePanel", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wizard, Nothing)
+                CallPrivate(wizard, "affichePanel")
             End If
-            Dim worker As Threading.Thread = Member(wizard, "_workerThread").GetValue(wizard)
-            Do While worker IsNot Nothing AndAlso worker.IsAlive : Application.DoEvents() : Loop
-            Application.DoEvents()
+            AwaitWorker(wizard)
         End Using
     End Sub
 

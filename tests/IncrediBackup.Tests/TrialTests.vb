@@ -65,24 +65,13 @@ Public Class TrialTests
     <Fact>
     Public Sub TwoBackupsCountedBeforeARestartRefuseTheThird()
         LaySampleProfile()
-        Dim before As Object = Registry.GetValue("HKEY_CURRENT_USER\Software\IE\Krnl386", "func1", Nothing)
-        SetBackupCount("2") ' as backup's SaveCompleted writes it after the second backup
-        Try
-            Using window As IncrediBackup.main = Start()
-                CType(window.Controls.Find("ButtonBackup", True)(0), Button).PerformClick()
-                Application.DoEvents()
-                    ' The trial notice again instead of the wizard, and the main window stays.
-                Assert.Equal(New String() {"NeedRegistration", "NeedRegistration"}, answered.ToArray())
-                Assert.True(window.Visible)
-            End Using
-        Finally
-            SetBackupCount(before)
-        End Try
-    End Sub
-
-    Private Shared Sub SetBackupCount(ByVal count As Object)
-        Using counters As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\IE\Krnl386")
-            If count Is Nothing Then counters.DeleteValue("func1", False) Else counters.SetValue("func1", count)
+        PutCounter(Registry.CurrentUser, "func1", "2") ' as backup's SaveCompleted writes it after the second backup
+        Using window As IncrediBackup.main = Start()
+            CType(window.Controls.Find("ButtonBackup", True)(0), Button).PerformClick()
+            Application.DoEvents()
+            ' The trial notice again instead of the wizard, and the main window stays.
+            Assert.Equal(New String() {"NeedRegistration", "NeedRegistration"}, answered.ToArray())
+            Assert.True(window.Visible)
         End Using
     End Sub
 End Class
