@@ -2,7 +2,7 @@
 // AxHost stand-in asks StandIns.Create for the control of a wrapper's CLSID: the folder tree
 // (JamShellTree) gets a working Windows Forms tree of this machine's folders; every other
 // control gets a plain object that answers its interface, keeping property values by name and
-// returning defaults from methods.
+// returning defaults (an empty string for a string) from methods.
 namespace AxShellBrowser
 {
     using System;
@@ -62,10 +62,16 @@ namespace AxShellBrowser
             {
                 values[name.Substring(4)] = call.GetArg(0);
             }
-            else if (!(name.StartsWith("get_") && values.TryGetValue(name.Substring(4), out result))
-                     && method.ReturnType.IsValueType && method.ReturnType != typeof(void))
+            else if (!(name.StartsWith("get_") && values.TryGetValue(name.Substring(4), out result)))
             {
-                result = Activator.CreateInstance(method.ReturnType);
+                if (method.ReturnType == typeof(string))
+                {
+                    result = "";
+                }
+                else if (method.ReturnType.IsValueType && method.ReturnType != typeof(void))
+                {
+                    result = Activator.CreateInstance(method.ReturnType);
+                }
             }
             return new ReturnMessage(result, null, 0, call.LogicalCallContext, call);
         }

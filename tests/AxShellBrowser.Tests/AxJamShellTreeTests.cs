@@ -1,4 +1,5 @@
 using System.IO;
+using System.Linq;
 using System.Windows.Forms;
 using AxShellBrowser;
 using Xunit;
@@ -53,5 +54,25 @@ public class AxJamShellTreeTests
         var tree = new AxJamShellTree();
         var ex = Assert.Throws<AxShellBrowser.AxHost.InvalidActiveXStateException>(() => tree.SelectedFolder);
         Assert.Contains("SelectedFolder", ex.Message);
+    }
+
+    [Fact]
+    public void EveryWrapperCanBePutOnAFormAndShown()
+    {
+        var wrappers = typeof(AxJamShellTree).Assembly.GetTypes()
+            .Where(t => t.IsSubclassOf(typeof(AxShellBrowser.AxHost)) && !t.IsAbstract).ToList();
+        Assert.Equal(12, wrappers.Count);
+        foreach (var type in wrappers)
+        {
+            using (var form = new Form())
+            {
+                var control = (AxShellBrowser.AxHost)System.Activator.CreateInstance(type);
+                ((System.ComponentModel.ISupportInitialize)control).BeginInit();
+                form.Controls.Add(control);
+                ((System.ComponentModel.ISupportInitialize)control).EndInit();
+                form.Show();
+                Assert.True(control.IsHandleCreated, type.Name);
+            }
+        }
     }
 }
