@@ -501,12 +501,13 @@ namespace AxShellBrowser
         }
 		/// <summary>
 		/// The multicaster forwards the control's change notification here. The handler list is
-		/// read once, so a handler removed on another thread during the call may still run this
-		/// time.
+		/// read once into a local, so a handler removed on another thread during the call may still
+		/// run this time.
 		/// </summary>
 		internal void RaiseOnOnChange(object sender, System.EventArgs e)
 		{
-			if (be != null) be(sender, e);
+			System.EventHandler handler = be;
+			if (handler != null) handler(sender, e);
 		}
     }
 }

@@ -123,8 +123,8 @@ Public Class AdressBook
                 Dim j As Integer
                 j = 0
                 While res.Read()
-                    ' Rows with an empty e-mail column are not copied.
-                    If res.Item(1) <> "" Then
+                    ' Rows with an empty or NULL e-mail column are not copied.
+                    If res.Item(1).ToString <> "" Then
                         ReDim Preserve mesAddressesDB3(j)
                         ' These integer columns are converted without ToString, so their values
                         ' must convert to Integer.
@@ -146,6 +146,8 @@ Public Class AdressBook
                         j += 1
                     End If
                 End While
+                res.Close()
+                cmd.Dispose()
                 ' Closing inside the Using block is repeated when the connection is disposed.
                 cnx.Close()
             End Using
@@ -162,7 +164,7 @@ Public Class AdressBook
         Dim monb As String
         Dim i As Object
         Dim Temp As Object
-        Dim Couille As Long
+        Dim Couille As Integer
         Dim ContactChecked As Object
         Dim posDB As Integer
         Dim Unicode2 As Boolean
@@ -175,7 +177,7 @@ Public Class AdressBook
         Couille = FreeFile()
         FileOpen(Couille, imb, OpenMode.Binary, OpenAccess.Read)
         monb = New String(Chr(0), 54)
-        FileGet(1, monb)
+        FileGet(Couille, monb)
         i = 54
         ' The 54-byte header decides the layout: when its 27 characters from position 5 match this
         ' text, every record uses the wider version 2 layout, which reads each field through
@@ -189,7 +191,7 @@ Public Class AdressBook
         While i < posDB
             ' A one-character buffer reads exactly one byte, the record marker.
             monb = New String(Chr(0), 1)
-            FileGet(1, monb)
+            FileGet(Couille, monb)
             i += 1
             ' Each record starts with one marker byte. 100 or 102 means a contact body follows,
             ' and 102 marks it as deleted. 101 means a 93-byte block to skip. Any other byte is
@@ -204,11 +206,11 @@ Public Class AdressBook
                 ' read from the wrong place. It is 4915 bytes in version 2 and 2465 otherwise.
                 If Unicode2 Then
                     monb = New String(Chr(0), 4915)
-                    FileGet(1, monb)
+                    FileGet(Couille, monb)
                     i += 4915
                 Else
                     monb = New String(Chr(0), 2465)
-                    FileGet(1, monb)
+                    FileGet(Couille, monb)
                     i += 2465
                 End If
                 ' The array grows by one entry per contact body, whether or not the contact is
@@ -237,7 +239,7 @@ Public Class AdressBook
                     mesAddressesIMH(j).DeuxiemePrenom = Mid(monb, 116, 100)
                     mesAddressesIMH(j).DeuxiemePrenom = Trim(FormateUnicode(mesAddressesIMH(j).DeuxiemePrenom))
                 Else
-                    mesAddressesIMH(j).DeuxiemePrenom = Mid(monb, 66, 100)
+                    mesAddressesIMH(j).DeuxiemePrenom = Mid(monb, 66, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).DeuxiemePrenom, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).DeuxiemePrenom = Left(mesAddressesIMH(j).DeuxiemePrenom, Temp - 1)
@@ -473,7 +475,7 @@ Public Class AdressBook
                 j += 1
             ElseIf Asc(monb) = 101 Then
                 monb = New String(Chr(0), 93)
-                FileGet(1, monb)
+                FileGet(Couille, monb)
                 i += 93
             End If
         End While

@@ -29,6 +29,7 @@ Public Class accounts
                 ' ScanFolders reads this path later, so it must be set before any identity is
                 ' scanned.
                 IncrediBackup.variables.appPath = CStr(myKey.GetValue("ApplicationPath"))
+                myKey.Close()
             End If
             myKey = Registry.CurrentUser.OpenSubKey("Software\Incredimail\Identities\")
             If myKey Is Nothing Then
@@ -40,8 +41,8 @@ Public Class accounts
                 Throw New InvalidOperationException("Invalid Operation")
             End If
             mySubKeys = myKey.GetSubKeyNames
-            ' This is the registry count; if an exception stops the loop early, the array holds
-            ' fewer filled entries.
+            ' This is the registry count; if an exception stops the loop early, the Catch brings it
+            ' down to the entries filled.
             Me.nBAccounts = myKey.SubKeyCount
             i = 0
             For Each subKey As String In mySubKeys
@@ -60,9 +61,14 @@ Public Class accounts
                 ' A missing IMRG1 value converts to 0.
                 mesComptesMail(i).genre = CInt(Temp2.GetValue("IMRG1"))
                 mesComptesMail(i).retrieveMailAccounts()
+                Temp2.Close()
                 i = i + 1
             Next
+            myKey.Close()
         Catch expex As Exception
+            ' The count and the array keep to the identities read in full before the failure.
+            Me.nBAccounts = i
+            If i > 0 Then ReDim Preserve mesComptesMail(i - 1)
         End Try
         ' This runs after the Catch, so the identities read before any failure are still sorted.
         Me.SortByIndetityName()
@@ -195,9 +201,11 @@ Public Class AccountHeader
                 MesMails(i).pop = CStr(Temp2.GetValue("PopServer"))
                 MesMails(i).popAcc = CStr(Temp2.GetValue("PopAccount"))
                 MesMails(i).smtp = CStr(Temp2.GetValue("SmtpServer"))
+                Temp2.Close()
 
                 i = (i + 1)
             Next
+            myKey.Close()
 
             myBook = New AdressBook(Me.id)
             myBook.retrieveAddresses()
@@ -248,8 +256,8 @@ Public Class AccountHeader
                 reader = command.ExecuteReader()
                 Dim i As Integer = 0
                 Do While reader.Read()
-                    ' Rows whose parent column is empty are not listed as folders.
-                    If reader(1) <> "" Then
+                    ' Rows whose parent column is empty or NULL are not listed as folders.
+                    If reader(1).ToString() <> "" Then
                         ReDim Preserve Me.myFolders(i)
                         Me.myFolders(i).containerId = reader(0).ToString()
                         Me.myFolders(i).fileName = (reader(4).ToString())
@@ -260,6 +268,8 @@ Public Class AccountHeader
                         i = i + 1
                     End If
                 Loop
+                reader.Close()
+                command.Dispose()
                 connection.Close()
             End Using
         Catch ex As Exception

@@ -172,6 +172,7 @@ Public Class backup
             End If
             ' The default of 1 treats an absent IsValid value as valid.
             test = CInt(identity.GetValue("IsValid", 1))
+            identity.Close()
             If (test <> 0) Then
                 CheckifIdentityIsValid = True
             Else
@@ -223,8 +224,8 @@ Public Class backup
     End Sub
     Private Sub DoSave()
 
-        ' A failing statement does not stop the backup; execution moves on to the next statement.
-        On Error Resume Next
+        ' A failing statement stops the backup, and SaveFailed tells the user why.
+        On Error GoTo saveError
 
         Using zip As New ZipFile()
             ' This lets entry names with non-ASCII characters keep their form.
@@ -289,7 +290,9 @@ Public Class backup
             ' then the Accounts tree, then the Accounts_New tree.
             Me.BackupIdentityId()
 
-            Me.BackupKeyValues(Registry.CurrentUser.OpenSubKey("Software\Incredimail\Identities\" & currentUserID))
+            Using identityKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Incredimail\Identities\" & currentUserID)
+                Me.BackupKeyValues(identityKey)
+            End Using
 
             Dim regKeyData As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Incredimail\Identities\" & currentUserID & "\Accounts")
             If regKeyData IsNot Nothing Then
@@ -352,6 +355,9 @@ Public Class backup
         End Using
 
         Return
+
+saveError:
+        SaveFailed(Err.Description)
 
     End Sub
     Private Delegate Sub SaveEntryProgress(ByVal e As SaveProgressEventArgs)
@@ -434,6 +440,20 @@ Public Class backup
 
 
     End Sub
+    ''' <summary>
+    ''' Ends a backup whose archive could not be written: the wizard gives way to the main window, as
+    ''' after a completed save, and the user is told the reason.
+    ''' </summary>
+    Private Sub SaveFailed(ByVal reason As String)
+        If (Me.lblStatus.InvokeRequired) Then
+            Me.lblStatus.Invoke(New Action(Of String)(AddressOf SaveFailed), reason)
+            Return
+        End If
+        exportation = False
+        Me.Visible = False
+        main.Visible = True
+        MsgBox(reason, MsgBoxStyle.Critical, GetLangString("MainCaption"))
+    End Sub
     Private Sub SaveBackupTImestamp()
         Dim timeStamp As UInt64 = 0
         Dim nt As DateTime = DateTime.UtcNow
@@ -515,7 +535,7 @@ Public Class backup
         If Not Me._saveCanceled Then
             Me._nFilesAdded += 1
             Me.ProgressBar1.PerformStep()
-            Me.lblStatus.Text = String.Format(GetLangString("OverallAdding"), Me._nFilesAdded + 1, Me._nEntriesToAdd)
+            Me.lblStatus.Text = String.Format(GetLangString("OverallAdding"), Me._nFilesAdded, Me._nEntriesToAdd)
             LblStatus2.Text = GetLangString("CurrAddFile") & e.CurrentEntry.FileName
             Me.Update()
         End If
@@ -612,7 +632,7 @@ Public Class backup
 
     ''' <summary>
     ''' Depth first: a key's values are written before those of its subkeys. The Nothing check ends
-    ''' a branch whose subkey could not be opened.
+    ''' a branch whose subkey could not be opened. Each key is closed once its branch is written.
     ''' </summary>
     Private Sub BackupKey(ByVal regKey As RegistryKey)
         If regKey Is Nothing Then
@@ -623,6 +643,7 @@ Public Class backup
         For Each strSubKeyName As String In regKey.GetSubKeyNames()
             BackupKey(regKey.OpenSubKey(strSubKeyName))
         Next
+        regKey.Close()
     End Sub
 
 End Class

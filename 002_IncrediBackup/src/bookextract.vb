@@ -199,6 +199,7 @@ Public Class bookextract
             Me.Visible = False
             MsgBox("Contacts extraction successfull.", MsgBoxStyle.Information, "IncrediBackup")
         Catch ex As Exception
+            FileClose(mfile)
             _saveCanceled = True
             main.Visible = True
             Me.Visible = False

@@ -498,6 +498,7 @@ Public Class exportEML
         Finally
             Me.Visible = False
             main.Visible = True
+            exportation = False
         End Try
 
     End Sub
@@ -565,6 +566,8 @@ Public Class exportEML
             ' The message shows before Finally hides the form.
             MsgBox("Extraction completed", MsgBoxStyle.Information, "IncrediBackup")
         Catch ex As Exception
+            ' ExtractMsgIMH ends on a message it could not write with the folder's index still open.
+            FileClose(1)
             Me.Visible = False
             main.Visible = True
             exportation = False
@@ -581,7 +584,7 @@ Public Class exportEML
     ''' <summary>
     ''' Second pass over a folder's .imh file. It finds each record marker, reads the header fields,
     ''' and writes each kept message through openEmail. On Error Resume Next silently skips any
-    ''' failing statement.
+    ''' failing statement, save the call of openEmail, whose error reaches the caller.
     ''' </summary>
     Private Sub ExtractMsgIMH(ByVal chemOut As String, ByRef Fich As String, ByRef maximi As Integer)
         On Error Resume Next
@@ -615,7 +618,8 @@ Public Class exportEML
         rownum = 0
         comptFich = 0
         ' This uses legacy file number 1, which RecupHeader also opens. Each routine closes it
-        ' before returning, and the two must never run at the same time.
+        ' before returning (lanceExtractionIMH does, when openEmail's error ends this one), and
+        ' the two must never run at the same time.
         FileOpen(1, laCh, OpenMode.Binary, OpenAccess.Read)
         TestS = New String(Chr(0), 4)
         FileGet(1, TestS)
@@ -790,7 +794,7 @@ Public Class exportEML
                 mySubj = lsubj
                 Dim notDeleted As Boolean
                 notDeleted = True
-                If isHTML = True Then
+                If IsDeleted = True Then
                     If Checkdeleted.Checked = False Then
                         notDeleted = False
                     End If
@@ -807,8 +811,11 @@ Public Class exportEML
                         ' with an upper bound of -1.
                         If msgSize > 0 Then
                             ' comptFich counts every marker, skipped records included, so file
-                            ' numbers follow the record's position in the .imh file.
+                            ' numbers follow the record's position in the .imh file. A message
+                            ' that cannot be written ends the export with its error.
+                            On Error GoTo 0
                             openEmail(pttor, msgSize, mySubj, comptFich, Fich, chemOut)
+                            On Error Resume Next
                         End If
                 End If
             End If
@@ -1005,11 +1012,11 @@ Public Class exportEML
     ''' <summary>
     ''' Copies msgSize bytes at msgPos from the folder's .imm file into Temp.eml in the temp
     ''' directory. It then rewrites that file line by line as "&lt;index&gt; - &lt;subject&gt;.eml",
-    ''' replacing placeholder lines with Base64 attachment data. On Error Resume Next silently skips
-    ''' any failing statement.
+    ''' replacing placeholder lines with Base64 attachment data. A failing statement ends the message:
+    ''' the files still open are closed and the error goes to the caller, which reports it.
     ''' </summary>
     Private Sub openEmail(ByVal msgPos As String, ByVal msgSize As String, ByVal subject As String, ByVal index As Integer, ByVal folderID As String, ByVal saveIn As String)
-        On Error Resume Next
+        On Error GoTo mailError
         'Ouverture et extraction du message depuis le fichier imm.
         'tester si l'arborescence existe - bug correction v1035
         If FolderExists(saveIn) = False Then
@@ -1140,6 +1147,13 @@ Public Class exportEML
         sr.Close()
         objWriter.Close()
         File.Delete(tmpPath & "Temp.eml")
+        Exit Sub
+
+mailError:
+        If OMMStrea IsNot Nothing Then OMMStrea.Close()
+        If sr IsNot Nothing Then sr.Close()
+        If objWriter IsNot Nothing Then objWriter.Close()
+        Throw Err.GetException()
     End Sub
 
     ''' <summary>

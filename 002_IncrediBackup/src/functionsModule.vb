@@ -67,16 +67,17 @@ Module functionsModule
         Demo = False
     End Sub
     Function GetFolder(ByVal hWndModal As Integer, ByRef title As String) As String
-        Dim objfolder As New FolderBrowserDialog
-        objfolder.Description = title
-        objfolder.ShowNewFolderButton = False
-        objfolder.RootFolder = Environment.SpecialFolder.Desktop
-        If objfolder.ShowDialog() = DialogResult.OK Then
-            Return objfolder.SelectedPath
-        Else
-            ' An empty string means the dialog was cancelled.
-            Return ""
-        End If
+        Using objfolder As New FolderBrowserDialog
+            objfolder.Description = title
+            objfolder.ShowNewFolderButton = False
+            objfolder.RootFolder = Environment.SpecialFolder.Desktop
+            If objfolder.ShowDialog() = DialogResult.OK Then
+                Return objfolder.SelectedPath
+            Else
+                ' An empty string means the dialog was cancelled.
+                Return ""
+            End If
+        End Using
 
     End Function
     ''' <summary>
@@ -252,8 +253,8 @@ Module functionsModule
     End Function
 #End Region
     ''' <summary>
-    ''' Returns False only when neither process was running or the user agreed to kill both. In
-    ''' every other case it returns True.
+    ''' Returns False only when neither process was running, both had ended by the time the user
+    ''' answered, or the user agreed to kill both. In every other case it returns True.
     ''' </summary>
     Function DetectAndKillIMProc(ByVal sKillString As String) As Boolean
         Dim bRet As Boolean = False
@@ -264,6 +265,7 @@ Module functionsModule
                 ' The user may have closed the client while the first message was open, so the
                 ' check is made again before asking to kill.
                 If (Process.GetProcessesByName("incmail").Length = 0) And (Process.GetProcessesByName("imapp").Length = 0) Then
+                    bRet = False
                 Else
                     If MsgBox(GetLangString("IMStillRunningBeforeKill"), MsgBoxStyle.OkCancel, GetLangString("MainCaption")) = MsgBoxResult.Ok Then
                         For Each p As Process In Process.GetProcessesByName("incmail")
@@ -316,8 +318,10 @@ Module functionsModule
 
                     myReg = Registry.CurrentUser.OpenSubKey("Software\Incredimail\Identities\" & keyName)
                     iName = myReg.GetValue("Identity")
+                    myReg.Close()
 
-                    If iName.Length <> 0 Then
+                    ' An identity without a name, such as the one being restored, is passed over.
+                    If Len(iName) <> 0 Then
                         If sNewIndentityName = iName Then
                             bFound = True
                         End If

@@ -108,6 +108,7 @@ Public Class restore
             If tmpRegKey2 Is Nothing Then Throw New InvalidOperationException("Invalid Operation")
 
             tmpRegVal = CType(tmpRegKey2.GetValue("IsValid", 1), Integer)
+            tmpRegKey2.Close()
             If tmpRegVal Then bIsValid = True
 
             Return bIsValid
@@ -328,6 +329,7 @@ Public Class restore
 
                 p.Start()
                 p.WaitForExit()
+                p.Dispose()
                 System.IO.Directory.Delete(appPath & "Content", True)
 
             End Using
@@ -342,6 +344,8 @@ Public Class restore
 
                     sNegatedSubKey = sr.ReadLine
                     sNegatedSubKey = sNegatedSubKey.Replace(sOldIMKey, sChosenResotreIndetityGUID)
+                    ' Only values of the restored identity's own key and its subkeys are written.
+                    Dim bInIdentity As Boolean = (sNegatedSubKey & "\").StartsWith("HKEY_CURRENT_USER\Software\Incredimail\Identities\" & sChosenResotreIndetityGUID & "\", StringComparison.OrdinalIgnoreCase)
 
                     Dim sNegatedValue As String
                     sNegatedValue = sr.ReadLine
@@ -356,12 +360,12 @@ Public Class restore
                             binData(k) = sr.ReadLine
                         Next
 
-                        Microsoft.Win32.Registry.SetValue(sNegatedSubKey, sNegatedValue, binData, negatedContentKeyKind)
+                        If bInIdentity Then Microsoft.Win32.Registry.SetValue(sNegatedSubKey, sNegatedValue, binData, negatedContentKeyKind)
 
                     Else
 
                         Dim negatedContentKey As String = sr.ReadLine
-                        Microsoft.Win32.Registry.SetValue(sNegatedSubKey, sNegatedValue, negatedContentKey, negatedContentKeyKind)
+                        If bInIdentity Then Microsoft.Win32.Registry.SetValue(sNegatedSubKey, sNegatedValue, negatedContentKey, negatedContentKeyKind)
 
                     End If
 
@@ -397,11 +401,14 @@ Public Class restore
                 Dim rKeysList As String() = rKeyAccounts.GetSubKeyNames()
 
                 For Each skey As String In rKeysList
-                    If rKeyAccounts.OpenSubKey(skey).GetValue("Technology").Equals("IMAP") Then
-                        My.Computer.Registry.SetValue(baseReg & "\" & skey, "AfterRestore", 1, _
-                        Microsoft.Win32.RegistryValueKind.DWord)
-                    End If
+                    Using rKeyAccount As Microsoft.Win32.RegistryKey = rKeyAccounts.OpenSubKey(skey)
+                        If rKeyAccount.GetValue("Technology").Equals("IMAP") Then
+                            My.Computer.Registry.SetValue(baseReg & "\" & skey, "AfterRestore", 1, _
+                            Microsoft.Win32.RegistryValueKind.DWord)
+                        End If
+                    End Using
                 Next
+                rKeyAccounts.Close()
             End If
 
             FinSuccess()
@@ -516,13 +523,13 @@ zipnowork:
             Dim File As String = ""
             For Each directory In directories
                 Call ClearAttributes(directory)
-                Dim Files() As String = System.IO.Directory.GetFiles(directory)
-                For Each File In Files
-
-                    System.IO.File.SetAttributes(File, System.IO.FileAttributes.Normal)
-
-                Next File
             Next directory
+            Dim Files() As String = System.IO.Directory.GetFiles(currentDir)
+            For Each File In Files
+
+                System.IO.File.SetAttributes(File, System.IO.FileAttributes.Normal)
+
+            Next File
         End If
 
     End Sub

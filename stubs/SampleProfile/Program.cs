@@ -159,12 +159,12 @@ public static class Program
         if (!db3) return;
         Db3(Path.Combine(store, "Containers.db"), c =>
         {
-            // Read by position: Containers 0 ID, 1 parent, 2 index, 3 label, 4 file name, 8 message
-            // count; Headers 1 container, 2 sender, 4 subject, 17 position, 19 size, 20 deleted.
+            // Read by position: Containers 0 ID, 1 parent (NULL for the top-level one), 2 index, 3
+            // label, 4 file name, 8 message count; Headers 1 container, 2 sender, 4 subject, 17 position, 19 size, 20 deleted.
             Exec(c, "CREATE TABLE Containers (ContainerID TEXT, ParentContainerID TEXT, IndexInParent INTEGER, Label TEXT, FileName TEXT, ContainerType INTEGER, UnreadCount INTEGER, Flags INTEGER, MessageCount INTEGER)");
             Exec(c, "CREATE TABLE Headers (HeaderID INTEGER PRIMARY KEY, ContainerID TEXT, MsgFrom TEXT, MsgTo TEXT, Subject TEXT, ReceivedDate INTEGER, SentDate INTEGER, Priority INTEGER, IsRead INTEGER, Replied INTEGER, Forwarded INTEGER, Flagged INTEGER, HasAttachment INTEGER, MessageID TEXT, Charset TEXT, Tag TEXT, Color INTEGER, MsgPos INTEGER, StoreFlags INTEGER, MsgSize INTEGER, Deleted INTEGER)");
             const string insert = "INSERT INTO Containers VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8)";
-            Exec(c, insert, "{ROOT}", "", 0, "Root", "", 0, 0, 0, 0);
+            Exec(c, insert, "{ROOT}", DBNull.Value, 0, "Root", "", 0, 0, 0, 0);
             for (int n = 0; n < index.Count; n++)
             {
                 string folder = (string)index[n][0], cid = "{" + folder.ToUpperInvariant().Replace(' ', '-') + "}";
@@ -192,8 +192,8 @@ public static class Program
             + "\"\r\nContent-Transfer-Encoding: base64\r\n\r\n----------[%ImFilePath%]----------" + m.Attachment + "\r\n--part--\r\n");
     }
 
-    // A 4-byte tag, then per message: the 8-byte marker, flag bytes (2 at +0 and 0 at +4 for a
-    // deleted message, else 1 and 1), then length-prefixed strings and little-endian numbers at the
+    // A 4-byte tag, then per message: the 8-byte marker, flag bytes (at +0 2 for an HTML message,
+    // here the one with an attachment, else 1; at +4 0 for a deleted message, else 1), then length-prefixed strings and little-endian numbers at the
     // offsets RecupHeader/ExtractMsgIMH read.
     static byte[] Imh(Msg[] msgs, int[][] at, bool unicode)
     {
@@ -204,7 +204,7 @@ public static class Program
         for (int i = 0; i < msgs.Length; i++)
         {
             b.AddRange(new byte[] { 0x3C, 0x12, 0x08, 0x49, 0x17, 0x09, 0x45, 0x3E });
-            b.Add((byte)(msgs[i].Deleted ? 2 : 1)); zeros(3);
+            b.Add((byte)(msgs[i].Attachment != null ? 2 : 1)); zeros(3);
             b.Add((byte)(msgs[i].Deleted ? 0 : 1)); zeros(3);
             b.Add((byte)(msgs[i].Attachment == null ? 7 : 9)); zeros(17);
             str("msg"); str(msgs[i].From); str(msgs[i].Subject); zeros(12);

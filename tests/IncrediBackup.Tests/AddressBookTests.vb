@@ -65,12 +65,15 @@ Public Class AddressBookTests
     End Sub
 
     <Fact>
-    Public Sub DatabaseRowWithoutEmailIsLeftOut()
+    Public Sub DatabaseRowWithoutEmailOrWithANullOneIsLeftOut()
         LaySampleProfile()
         Using cnx As New System.Data.SQLite.SQLiteConnection("Data Source=" & Path.Combine(folder, "Identities", "{5a3f0c11-2b7e-4d19-9c41-0000000000a1}", "AddressBook", "AddrBook.db3"))
             cnx.Open()
             Dim cmd As New System.Data.SQLite.SQLiteCommand("UPDATE Contacts SET Email = @mail WHERE ContactID = 1", cnx)
             cmd.Parameters.AddWithValue("@mail", "")
+            cmd.ExecuteNonQuery()
+            ' A row read first whose e-mail column is NULL.
+            cmd = New System.Data.SQLite.SQLiteCommand("INSERT INTO Contacts (ContactID, DisplayName) VALUES (0, 'No mail')", cnx)
             cmd.ExecuteNonQuery()
         End Using
         Dim book As IncrediBackup.AdressBook = New IncrediBackup.accounts().mesComptesMail(0).myBook

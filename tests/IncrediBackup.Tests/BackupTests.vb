@@ -62,6 +62,29 @@ Public Class BackupTests
     End Sub
 
     <Fact>
+    Public Sub SaveThatFailsIsToldAndGivesTheMainWindowBack()
+        LaySampleProfile()
+        Dim dialogs As New List(Of String)
+        MainWindow().Visible = False
+        Using wizard As IncrediBackup.backup = BackupTests.Wizard()
+            wizard.Show()
+            CType(wizard.Controls.Find("List1", True)(0), ListBox).SelectedIndex = 0
+            ClickNext(wizard)
+            ' A folder that no file can be written in.
+            CObj(wizard.Controls.Find("explorerdir1", True)(0).Controls(0)).SelectedFolder = "/proc"
+            ClickNext(wizard)
+            Using DialogCloser(dialogs)
+                AwaitWorker(wizard)
+            End Using
+            Assert.False(PrivateField(wizard, "exportation").GetValue(wizard))
+            Assert.False(wizard.Visible)
+        End Using
+        Assert.True(MainWindow().Visible)
+        Assert.Contains("MessageBoxForm", dialogs)
+        Assert.DoesNotContain("OpenZipFolder", dialogs)
+    End Sub
+
+    <Fact>
     Public Sub InvalidIdentityIsNotListed()
         LaySampleProfile()
         Using form As IncrediBackup.backup = Wizard()

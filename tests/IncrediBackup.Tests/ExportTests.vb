@@ -74,6 +74,33 @@ Public Class ExportTests
     End Sub
 
     <Fact>
+    Public Sub StoreThatCannotBeReadEndsTheExportWithoutWritingInBothFormats()
+        For Each identity As String() In {New String() {"Alice Martin", "{5a3f0c11-2b7e-4d19-9c41-0000000000a1}"}, New String() {"Chloe Petit", "{5a3f0c11-2b7e-4d19-9c41-0000000000c3}"}}
+            Dim w As IncrediBackup.exportEML = Wizard(identity(0), False)
+            Dim store As String = Path.Combine(folder, "Identities", identity(1), "Message Store")
+            Dim done As String
+            ' Another program holds the stores of both folders that have mail open.
+            Using inbox As New FileStream(Path.Combine(store, "Inbox.imm"), FileMode.Open, FileAccess.Read, FileShare.None), sent As New FileStream(Path.Combine(store, "Sent Items.imm"), FileMode.Open, FileAccess.Read, FileShare.None)
+                done = Export(w, "", False)
+            End Using
+            ' The export stops at the first of them, so the folders after it are never made.
+            Assert.Empty(Directory.GetFiles(done, "*", SearchOption.AllDirectories))
+            Assert.InRange(Directory.GetDirectories(done).Length, 1, 2)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub CancelDuringAnOlderFormatExportShowsTheMainWindowWithTheOlderBooksRead()
+        Dim w As IncrediBackup.exportEML = Wizard("Bruno Keller", False)
+        ' The click lands while the first message is shown, the folder's index file still open.
+        Dim cancel As EventHandler = Sub() CallPrivate(w, "Button1_Click", Nothing, EventArgs.Empty)
+        AddHandler w.Controls.Find("Label3", True)(0).TextChanged, cancel
+        Export(w, "", False)
+        Dim bruno As IncrediBackup.AccountHeader = MainWindow().mAccounts.mesComptesMail.Single(Function(a) a.identity = "Bruno Keller")
+        Assert.Equal(New String() {"Bob Stone", "Carla Diaz", "Dan Wu"}, bruno.myBook.mesAddressesIMH.Select(Function(c) c.NomAffichage).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub TrialModeStopsTheExportAtTheLimitInBothFormats()
         Dim limite As Reflection.FieldInfo = app.GetType("IncrediBackup.variables").GetField("limite")
         limite.SetValue(Nothing, 1)

@@ -91,6 +91,23 @@ Public Class RestoreTests
     End Sub
 
     <Fact>
+    Public Sub RestoreWritesOnlyTheValuesUnderTheRestoredIdentitysKey()
+        LaySampleProfile()
+        Dim identities As String = "HKEY_CURRENT_USER\" & KeyPath & "\Identities\"
+        Dim zipPath As String = Path.Combine(folder, "made.ibk")
+        Using zip As New Ionic.Zip.ZipFile
+            ' Old id, then records of key, value name, kind (1, a string) and value.
+            zip.AddEntry("Identities/Identity/RegDetails.txt", String.Join(vbCrLf, "{old}", identities & "{old}", "Signature", "1", "Best regards", identities & Alice, "Identity", "1", "Overwritten", ""))
+            zip.AddEntry("Content/Skins/Blue.ims", "skin")
+            zip.Save(zipPath)
+        End Using
+        Using wizard As New IncrediBackup.restore : Drive(wizard, 3, zipPath) : End Using
+        Assert.Contains("OpenImAfterRestore", dialogs)
+        Assert.Equal("Best regards", Registry.GetValue(identities & Chloe, "Signature", Nothing))
+        Assert.Equal("Alice Martin", Registry.GetValue(identities & Alice, "Identity", Nothing))
+    End Sub
+
+    <Fact>
     Public Sub ArchiveWithAnEntryOutsideTheDataFolderEndsInTheCorruptedMessageAndWritesNothing()
         LaySampleProfile()
         Using wizard As New IncrediBackup.restore
