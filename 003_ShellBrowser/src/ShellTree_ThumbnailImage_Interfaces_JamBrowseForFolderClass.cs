@@ -12,8 +12,6 @@ namespace ShellBrowser
   public interface IJamShellTreeX
   {
     
-    // Methoden:
-    
     [MethodImpl(MethodImplOptions.InternalCall)]
     [DispId(201)]
     bool InvokeCommandOnSelected([In(), MarshalAs(UnmanagedType.BStr)] string Command);
@@ -156,8 +154,6 @@ namespace ShellBrowser
   public interface IJamShellTreeXEvents
   {
     
-    // Methoden:
-
     [MethodImpl(MethodImplOptions.InternalCall)]
     [PreserveSig()]
     [DispId(201)]
@@ -264,8 +260,6 @@ namespace ShellBrowser
   public interface IJamThumbnailImageX
   {
     
-    // Methoden:
-    
     [MethodImpl(MethodImplOptions.InternalCall)]
     [DispId(222)]
     [TypeLibFunc(TypeLibFuncFlags.FHidden)]
@@ -287,8 +281,6 @@ namespace ShellBrowser
   [ComImport()]
   public interface IJamThumbnailImageXEvents
   {
-    
-    // Methoden:
     
     [MethodImpl(MethodImplOptions.InternalCall)]
     [PreserveSig()]
@@ -322,8 +314,6 @@ namespace ShellBrowser
       public virtual extern event IJamBrowseForFolderXEvents_OnCloseEventHandler OnClose;
       public virtual extern event IJamBrowseForFolderXEvents_OnShowEventHandler OnShow;
 
-    
-    // Methoden:
     
     [MethodImpl(MethodImplOptions.InternalCall)]
     [DispId(201)]
