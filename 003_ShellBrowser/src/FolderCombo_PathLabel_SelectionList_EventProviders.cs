@@ -34,7 +34,7 @@ namespace ShellBrowser
             m_ConnectionPointContainer.FindConnectionPoint(ref guid, out iConnPoint);
             // The list is created only after the lookup returns. Elsewhere the code relies on the
             // list and the connection point being set and cleared together.
-            m_ConnectionPoint = iConnPoint as IConnectionPoint;
+            m_ConnectionPoint = iConnPoint;
             // Create the ArrayList
             m_aEventSinkHelpers = new ArrayList();
         }
@@ -694,7 +694,7 @@ namespace ShellBrowser
             // If the label does not expose this source, the call throws and the connection point
             // stays null until a later attempt.
             m_ConnectionPointContainer.FindConnectionPoint(ref guid, out iConnPoint);
-            m_ConnectionPoint = iConnPoint as IConnectionPoint;
+            m_ConnectionPoint = iConnPoint;
             // Create the ArrayList
             m_aEventSinkHelpers = new ArrayList();
         }
@@ -744,7 +744,7 @@ namespace ShellBrowser
             // A missing source throws here, and the list is not created, so subscription fails
             // without leaving half-set state.
             m_ConnectionPointContainer.FindConnectionPoint(ref guid, out iConnPoint);
-            m_ConnectionPoint = iConnPoint as IConnectionPoint;
+            m_ConnectionPoint = iConnPoint;
             // Create the ArrayList
             m_aEventSinkHelpers = new ArrayList();
         }

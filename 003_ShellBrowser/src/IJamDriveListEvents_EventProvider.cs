@@ -33,7 +33,7 @@ namespace ShellBrowser
 			// A failing HRESULT here surfaces as an exception, so neither field is set and the
 			// next add tries again.
 			m_ConnectionPointContainer.FindConnectionPoint(ref key, out @null);
-			m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)@null;
+			m_ConnectionPoint = @null;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 

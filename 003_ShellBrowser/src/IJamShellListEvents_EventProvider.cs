@@ -32,7 +32,7 @@ namespace ShellBrowser
 			// answer to.
 			Guid eventsIID = new Guid("E5D831C8-CE00-42AF-988A-1B2354C34028");
 			m_ConnectionPointContainer.FindConnectionPoint(ref eventsIID, out tmp);
-			m_ConnectionPoint = (IConnectionPoint)tmp;
+			m_ConnectionPoint = tmp;
 			m_aEventSinkHelpers = new ArrayList();
 		}
 		/// <summary>

@@ -36,7 +36,7 @@ namespace ShellBrowser
             // The bytes must stay exactly as they are or the lookup finds nothing.
             Guid tmpGuid = new Guid(new byte[] {101, 164, 131, 128, 246, 200, 70, 77, 145, 194, 40, 250, 212, 5, 232, 238});
             m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out pConnectionPoint);
-            m_ConnectionPoint = (IConnectionPoint) pConnectionPoint;
+            m_ConnectionPoint = pConnectionPoint;
             // A fresh list, because the previous one was dropped when the connection point was
             // released.
             m_aEventSinkHelpers = new ArrayList();

@@ -20,7 +20,7 @@ namespace ShellBrowser
             // container.
             Guid guid = new Guid(new byte[] { 0xc4, 0x49, 0x35, 0xb1, 2, 0x3f, 0xc2, 0x45, 0x85, 0xb9, 0x23, 8, 140, 0x7f, 0xb7, 240 });
             this.m_ConnectionPointContainer.FindConnectionPoint(ref guid, out point);
-            this.m_ConnectionPoint = (IConnectionPoint) point;
+            this.m_ConnectionPoint = point;
             this.m_aEventSinkHelpers = new ArrayList();
         }
 

@@ -18,7 +18,7 @@ namespace ShellBrowser
             System.Runtime.InteropServices.ComTypes.IConnectionPoint pCP = null;
             System.Guid guid = new System.Guid(new byte[]{0x01,0xcb,0x1e,0x15,0x4f,0x85,0xc6,0x40,0xac,0x5f,0x57,0x4e,0x72,0x1f,0x6d,0xf4});
             this.m_ConnectionPointContainer.FindConnectionPoint(ref guid, out pCP);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(pCP));
+            this.m_ConnectionPoint = pCP;
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
 
@@ -155,7 +155,7 @@ namespace ShellBrowser
             System.Runtime.InteropServices.ComTypes.IConnectionPoint pCP = null;
             System.Guid guid = new System.Guid(new byte[]{0x00,0x73,0xee,0xac,0x88,0xba,0x46,0x4a,0xa6,0x34,0x06,0x40,0x8a,0xf5,0xcd,0x1d});
             this.m_ConnectionPointContainer.FindConnectionPoint(ref guid, out pCP);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(pCP));
+            this.m_ConnectionPoint = pCP;
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
 

@@ -40,7 +40,7 @@ namespace ShellBrowser
             // The ComTypes declaration turns a failed HRESULT into an exception, so a container
             // without this event interface throws here.
             m_ConnectionPointContainer.FindConnectionPoint( ref guid, out pCP );
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)pCP;
+            m_ConnectionPoint = pCP;
 
             // The list is created only after the lookup succeeds, so a failed lookup leaves both
             // fields null and the next add simply retries Init.
@@ -547,7 +547,7 @@ namespace ShellBrowser
             Guid guid = new Guid(0xFE52EAB0, 0xCB36, 0x42E8, 0x90, 0x07, 0x10, 0x38, 0x93, 0xF9, 0x16, 0x0F);
               
             m_ConnectionPointContainer.FindConnectionPoint( ref guid, out pCP );
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)pCP;
+            m_ConnectionPoint = pCP;
 
             // This runs after a successful lookup only, so both fields stay null if the lookup
             // fails.
@@ -863,7 +863,7 @@ namespace ShellBrowser
             Guid guid = new Guid(0xAB57DBA8, 0x6F34, 0x4E2E, 0x98, 0x35, 0xD3, 0x7E, 0xD3, 0xCD, 0x8B, 0x0C);
               
             m_ConnectionPointContainer.FindConnectionPoint( ref guid, out pCP );
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)pCP;
+            m_ConnectionPoint = pCP;
 
             // The list is created only after the lookup succeeds, keeping both fields null on
             // failure so a later call can retry.
