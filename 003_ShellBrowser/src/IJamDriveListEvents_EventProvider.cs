@@ -28,12 +28,12 @@ namespace ShellBrowser
 		/// </summary>
 		private void Init()
 		{
-			System.Runtime.InteropServices.ComTypes.IConnectionPoint @null = null;
+			System.Runtime.InteropServices.ComTypes.IConnectionPoint connectionPoint = null;
 			var key = new Guid(new byte[] { 131, 110, 221, 47, 176, 89, 146, 79, 153, 121, 254, 214, 169, 229, 199, 156 }); //'{2FDD6E83-59B0-4F92-9979-FED6A9E5C79C}'
 			// A failing HRESULT here surfaces as an exception, so neither field is set and the
 			// next add tries again.
-			m_ConnectionPointContainer.FindConnectionPoint(ref key, out @null);
-			m_ConnectionPoint = @null;
+			m_ConnectionPointContainer.FindConnectionPoint(ref key, out connectionPoint);
+			m_ConnectionPoint = connectionPoint;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 

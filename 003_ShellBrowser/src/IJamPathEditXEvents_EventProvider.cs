@@ -17,10 +17,10 @@ namespace ShellBrowser
 		/// </summary>
 		private void Init()
 		{
-			System.Runtime.InteropServices.ComTypes.IConnectionPoint @null = null;
+			System.Runtime.InteropServices.ComTypes.IConnectionPoint connectionPoint = null;
 			var key = new Guid(new byte[] { 223, 132, 130, 4, 222, 237, 48, 79, 164, 64, 75, 221, 156, 194, 65, 143 }); //'{048284DF-EDDE-4F30-A440-4BDD9CC2418F}'
-			m_ConnectionPointContainer.FindConnectionPoint(ref key, out @null);
-			m_ConnectionPoint = @null;
+			m_ConnectionPointContainer.FindConnectionPoint(ref key, out connectionPoint);
+			m_ConnectionPoint = connectionPoint;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 

@@ -27,12 +27,12 @@ namespace ShellBrowser
 		/// </summary>
 		private void Init()
 		{
-			IConnectionPoint tmp = null;
+			IConnectionPoint connectionPoint = null;
 			// FindConnectionPoint looks up the point by this interface ID, which the sink helpers
 			// answer to.
 			Guid eventsIID = new Guid("E5D831C8-CE00-42AF-988A-1B2354C34028");
-			m_ConnectionPointContainer.FindConnectionPoint(ref eventsIID, out tmp);
-			m_ConnectionPoint = tmp;
+			m_ConnectionPointContainer.FindConnectionPoint(ref eventsIID, out connectionPoint);
+			m_ConnectionPoint = connectionPoint;
 			m_aEventSinkHelpers = new ArrayList();
 		}
 		/// <summary>

@@ -78,9 +78,9 @@ namespace ShellBrowser
                 // then does nothing.
                 if ((this.m_aEventSinkHelpers != null))
                 {
-                    int m_aEventSinkHelperOriCount = this.m_aEventSinkHelpers.Count;
+                    int helperCount = this.m_aEventSinkHelpers.Count;
                     int i = 0;
-                    if ((0 < m_aEventSinkHelperOriCount))
+                    if ((0 < helperCount))
                     {
                         do
                         {
@@ -95,7 +95,7 @@ namespace ShellBrowser
                                 // Only when this was the last registered sink is the connection
                                 // point released and the list cleared, so a later add runs Init
                                 // again and reconnects.
-                                if ((1 < m_aEventSinkHelperOriCount))
+                                if ((1 < helperCount))
                                 {
                                     break;
                                 }
@@ -106,7 +106,7 @@ namespace ShellBrowser
                             }
                             i = (i + 1);
                         }
-                        while ((i < m_aEventSinkHelperOriCount));
+                        while ((i < helperCount));
                     }
                 }
             }
