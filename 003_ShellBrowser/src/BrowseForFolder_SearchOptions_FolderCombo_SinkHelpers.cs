@@ -139,11 +139,11 @@ namespace ShellBrowser
 		/// The key code is passed by reference, so a handler can change it before the value returns
 		/// to the control; with no handler it goes back unchanged.
 		/// </summary>
-		public void OnKeyPress(ref short a)
+		public void OnKeyPress(ref short key)
 		{
 			if (m_OnKeyPressDelegate != null)
 			{
-				m_OnKeyPressDelegate(ref a);
+				m_OnKeyPressDelegate(ref key);
 				return;
 			}
 		}

@@ -91,20 +91,20 @@ namespace ShellBrowser
         }
 
         /// <summary>
-        /// b is passed by ref so the handler can write a result back to the control; with no
+        /// execute is passed by ref so the handler can write a result back to the control; with no
         /// handler it stays as the control set it.
         /// </summary>
-        public void OnContextMenuSelect(string a, ref bool b)
+        public void OnContextMenuSelect(string command, ref bool execute)
         {
             if (m_OnContextMenuSelectDelegate !=  null) 
-                m_OnContextMenuSelectDelegate(a, ref b);
+                m_OnContextMenuSelectDelegate(command, ref execute);
 
         }
 
-        public void OnCheckStateChanged(int a, string b, ShellBrowser.TJamSelectionState c)
+        public void OnCheckStateChanged(int itemIndex, string path, ShellBrowser.TJamSelectionState checkState)
         {
             if (m_OnCheckStateChangedDelegate !=  null) 
-                m_OnCheckStateChangedDelegate(a, b, c);
+                m_OnCheckStateChangedDelegate(itemIndex, path, checkState);
 
         }
 
@@ -125,59 +125,59 @@ namespace ShellBrowser
         /// <summary>
         /// The key code is by ref, so a handler may replace it and the control sees the new value.
         /// </summary>
-        public void OnKeyPress(ref short a)
+        public void OnKeyPress(ref short key)
         {
             if (m_OnKeyPressDelegate !=  null) 
-                m_OnKeyPressDelegate(ref a);
+                m_OnKeyPressDelegate(ref key);
 
         }
 
         /// <summary>
-        /// c is by ref, so a handler's change to it is returned to the control before the drop goes
-        /// ahead.
+        /// executeDrop is by ref, so a handler's change to it is returned to the control before the
+        /// drop goes ahead.
         /// </summary>
-        public void OnBeforeShellDrop(string a, global::StdVCL.IStrings b, ref bool c)
+        public void OnBeforeShellDrop(string dropTarget, global::StdVCL.IStrings droppedFiles, ref bool executeDrop)
         {
             if (m_OnBeforeShellDropDelegate !=  null) 
-                m_OnBeforeShellDropDelegate(a, b, ref c);
+                m_OnBeforeShellDropDelegate(dropTarget, droppedFiles, ref executeDrop);
 
         }
 
         /// <summary>
-        /// b is by ref; the control reads whatever the handler leaves in it.
+        /// canAdd is by ref; the control reads whatever the handler leaves in it.
         /// </summary>
-        public void OnAddFolder(string a, ref bool b)
+        public void OnAddFolder(string itemFullPath, ref bool canAdd)
         {
             if (m_OnAddFolderDelegate !=  null) 
-                m_OnAddFolderDelegate(a, ref b);
+                m_OnAddFolderDelegate(itemFullPath, ref canAdd);
 
         }
 
-        public void OnEditCanceled(string a)
+        public void OnEditCanceled(string itemFullPath)
         {
             if (m_OnEditCanceledDelegate !=  null) 
-                m_OnEditCanceledDelegate(a);
+                m_OnEditCanceledDelegate(itemFullPath);
 
         }
 
-        public void OnUpdatedFolder(string a)
+        public void OnUpdatedFolder(string itemFullPath)
         {
             if (m_OnUpdatedFolderDelegate !=  null) 
-                m_OnUpdatedFolderDelegate(a);
+                m_OnUpdatedFolderDelegate(itemFullPath);
 
         }
 
-        public void OnChange(string a)
+        public void OnChange(string path)
         {
             if (m_OnChangeDelegate !=  null) 
-                m_OnChangeDelegate(a);
+                m_OnChangeDelegate(path);
 
         }
 
-        public void OnOperation(ShellBrowser.TJamShellOperation a, global::StdVCL.IStrings b, string c)
+        public void OnOperation(ShellBrowser.TJamShellOperation operation, global::StdVCL.IStrings files, string destination)
         {
             if (m_OnOperationDelegate !=  null) 
-                m_OnOperationDelegate(a, b, c);
+                m_OnOperationDelegate(operation, files, destination);
 
         }
 

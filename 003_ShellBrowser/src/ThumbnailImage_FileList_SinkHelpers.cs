@@ -119,11 +119,11 @@ namespace ShellBrowser
         /// The key code is passed by reference so a handler can change or suppress the key before
         /// the component processes it; without a handler it returns unchanged.
         /// </summary>
-        public void OnKeyPress(ref short a)
+        public void OnKeyPress(ref short key)
         {
             if (m_OnKeyPressDelegate != null)
             {
-                m_OnKeyPressDelegate(ref a);
+                m_OnKeyPressDelegate(ref key);
             }
         }
 
@@ -151,35 +151,35 @@ namespace ShellBrowser
             }
         }
 
-        public void OnSearchProgress(string a)
+        public void OnSearchProgress(string path)
         {
             if (m_OnSearchProgressDelegate != null)
             {
-                m_OnSearchProgressDelegate(a);
+                m_OnSearchProgressDelegate(path);
             }
         }
 
         /// <summary>
-        /// A handler can set b to change the component's decision on adding the item named by a;
-        /// with no handler b keeps the value the component passed in.
+        /// A handler can set canAdd to change the component's decision on adding the item named by
+        /// itemFullPath; with no handler canAdd keeps the value the component passed in.
         /// </summary>
-        public void OnAddItem(string a, ref bool b)
+        public void OnAddItem(string itemFullPath, ref bool canAdd)
         {
             if (m_OnAddItemDelegate != null)
             {
-                m_OnAddItemDelegate(a, ref b);
+                m_OnAddItemDelegate(itemFullPath, ref canAdd);
             }
         }
 
         /// <summary>
-        /// Setting c lets a handler affect whether the drop onto target a with file list b goes
-        /// ahead; unhandled, c is returned as received.
+        /// Setting executeDrop lets a handler affect whether the drop onto dropTarget with file list
+        /// droppedFiles goes ahead; unhandled, executeDrop is returned as received.
         /// </summary>
-        public void OnBeforeShellDrop(string a, IStrings b, ref bool c)
+        public void OnBeforeShellDrop(string dropTarget, IStrings droppedFiles, ref bool executeDrop)
         {
             if (m_OnBeforeShellDropDelegate != null)
             {
-                m_OnBeforeShellDropDelegate(a, b, ref c);
+                m_OnBeforeShellDropDelegate(dropTarget, droppedFiles, ref executeDrop);
             }
         }
 
@@ -187,11 +187,11 @@ namespace ShellBrowser
         /// The operation kind, affected files and the string argument are only passed on; nothing
         /// is returned to the component.
         /// </summary>
-        public void OnOperation(TJamShellOperation a, IStrings b, string c)
+        public void OnOperation(TJamShellOperation operation, IStrings files, string destination)
         {
             if (m_OnOperationDelegate != null)
             {
-                m_OnOperationDelegate(a, b, c);
+                m_OnOperationDelegate(operation, files, destination);
             }
         }
 
