@@ -18,7 +18,6 @@ namespace AxShellBrowser
 	public class AxJamFolderCombo : AxHost
 	{
 
-		// State
 		private ShellBrowser.IJamFolderComboX ocx;
 		/// <summary>
 		/// Built in CreateSink and receives the control's connection-point callbacks, which it
@@ -30,15 +29,14 @@ namespace AxShellBrowser
 		/// </summary>
 		private AxHost.ConnectionPointCookie cookie;
 		/// <summary>
-		/// The fields from bf to bk each hold one event's subscribers: bf OnChange, bg OnClick, bh
-		/// OnDblClick, bi OnDropDown, bj OnKeyPress, bk OnCloseUp.
+		/// Each of the following fields holds the subscribers of the event it is named after.
 		/// </summary>
-		private EventHandler bf;
-		private EventHandler bg;
-		private EventHandler bh;
-		private EventHandler bi;
-		private IJamFolderComboXEvents_OnKeyPressEventHandler bj;
-		private EventHandler bk;
+		private EventHandler onChangeEventHandler;
+		private EventHandler onClickEventHandler;
+		private EventHandler onDblClickEventHandler;
+		private EventHandler onDropDownEventHandler;
+		private IJamFolderComboXEvents_OnKeyPressEventHandler onKeyPressEventHandler;
+		private EventHandler onCloseUpEventHandler;
 
 		/// <summary>
 		/// The string is the same CLSID as the class attribute, without braces.
@@ -657,49 +655,49 @@ namespace AxShellBrowser
 		public event EventHandler OnChange
 		{
 			[MethodImpl(MethodImplOptions.Synchronized)]
-			add { bf = (EventHandler)System.Delegate.Combine(bf, value); }
+			add { onChangeEventHandler = (EventHandler)System.Delegate.Combine(onChangeEventHandler, value); }
 			[MethodImpl(MethodImplOptions.Synchronized)]
-			remove { bf = (EventHandler)System.Delegate.Remove(bf, value); }
+			remove { onChangeEventHandler = (EventHandler)System.Delegate.Remove(onChangeEventHandler, value); }
 		}
 
 		public event EventHandler OnClick
 		{
 			[MethodImpl(MethodImplOptions.Synchronized)]
-			add { bg = (EventHandler)System.Delegate.Combine(bg, value); }
+			add { onClickEventHandler = (EventHandler)System.Delegate.Combine(onClickEventHandler, value); }
 			[MethodImpl(MethodImplOptions.Synchronized)]
-			remove { bg = (EventHandler)System.Delegate.Remove(bg, value); }
+			remove { onClickEventHandler = (EventHandler)System.Delegate.Remove(onClickEventHandler, value); }
 		}
 
 		public event EventHandler OnDblClick
 		{
 			[MethodImpl(MethodImplOptions.Synchronized)]
-			add { bh = (EventHandler)System.Delegate.Combine(bh, value); }
+			add { onDblClickEventHandler = (EventHandler)System.Delegate.Combine(onDblClickEventHandler, value); }
 			[MethodImpl(MethodImplOptions.Synchronized)]
-			remove { bh = (EventHandler)System.Delegate.Remove(bh, value); }
+			remove { onDblClickEventHandler = (EventHandler)System.Delegate.Remove(onDblClickEventHandler, value); }
 		}
 
 		public event EventHandler OnDropDown
 		{
 			[MethodImpl(MethodImplOptions.Synchronized)]
-			add { bi = (EventHandler)System.Delegate.Combine(bi, value); }
+			add { onDropDownEventHandler = (EventHandler)System.Delegate.Combine(onDropDownEventHandler, value); }
 			[MethodImpl(MethodImplOptions.Synchronized)]
-			remove { bi = (EventHandler)System.Delegate.Remove(bi, value); }
+			remove { onDropDownEventHandler = (EventHandler)System.Delegate.Remove(onDropDownEventHandler, value); }
 		}
 
 		public event IJamFolderComboXEvents_OnKeyPressEventHandler OnKeyPress
 		{
 			[MethodImpl(MethodImplOptions.Synchronized)]
-			add { bj = (IJamFolderComboXEvents_OnKeyPressEventHandler)System.Delegate.Combine(bj, value); }
+			add { onKeyPressEventHandler = (IJamFolderComboXEvents_OnKeyPressEventHandler)System.Delegate.Combine(onKeyPressEventHandler, value); }
 			[MethodImpl(MethodImplOptions.Synchronized)]
-			remove { bj = (IJamFolderComboXEvents_OnKeyPressEventHandler)System.Delegate.Remove(bj, value); }
+			remove { onKeyPressEventHandler = (IJamFolderComboXEvents_OnKeyPressEventHandler)System.Delegate.Remove(onKeyPressEventHandler, value); }
 		}
 
 		public event EventHandler OnCloseUp
 		{
 			[MethodImpl(MethodImplOptions.Synchronized)]
-			add { bk = (EventHandler)System.Delegate.Combine(bk, value); }
+			add { onCloseUpEventHandler = (EventHandler)System.Delegate.Combine(onCloseUpEventHandler, value); }
 			[MethodImpl(MethodImplOptions.Synchronized)]
-			remove { bk = (EventHandler)System.Delegate.Remove(bk, value); }
+			remove { onCloseUpEventHandler = (EventHandler)System.Delegate.Remove(onCloseUpEventHandler, value); }
 		}
 
 		public virtual void Clear()
@@ -816,26 +814,26 @@ namespace AxShellBrowser
 		/// </summary>
 		internal void RaiseOnOnChange(object sender, EventArgs e)
 		{
-			if (bf != null)
-				bf(sender, e);
+			if (onChangeEventHandler != null)
+				onChangeEventHandler(sender, e);
 		}
 
 		internal void RaiseOnOnClick(object sender, EventArgs e)
 		{
-			if (bg != null)
-				bg(sender, e);
+			if (onClickEventHandler != null)
+				onClickEventHandler(sender, e);
 		}
 
 		internal void RaiseOnOnDblClick(object sender, EventArgs e)
 		{
-			if (bh != null)
-				bh(sender, e);
+			if (onDblClickEventHandler != null)
+				onDblClickEventHandler(sender, e);
 		}
 
 		internal void RaiseOnOnDropDown(object sender, EventArgs e)
 		{
-			if (bi != null)
-				bi(sender, e);
+			if (onDropDownEventHandler != null)
+				onDropDownEventHandler(sender, e);
 		}
 
 		/// <summary>
@@ -843,14 +841,14 @@ namespace AxShellBrowser
 		/// </summary>
 		internal void RaiseOnOnKeyPress(object sender, IJamFolderComboXEvents_OnKeyPressEvent e)
 		{
-			if (bj != null)
-				bj(sender, e);
+			if (onKeyPressEventHandler != null)
+				onKeyPressEventHandler(sender, e);
 		}
 
 		internal void RaiseOnOnCloseUp(object sender, EventArgs e)
 		{
-			if (bk != null)
-				bk(sender, e);
+			if (onCloseUpEventHandler != null)
+				onCloseUpEventHandler(sender, e);
 		}
 	}
 }
