@@ -98,7 +98,7 @@ namespace AxShellBrowser
         private ShellBrowser.IJamPathEditX  ocx;
 		private AxJamPathEditEventMulticaster eventMulticaster;
 		private AxHost.ConnectionPointCookie cookie;
-		private System.EventHandler be;
+		private System.EventHandler onChangeEventHandler;
         /// <summary>
         /// The GUID passed to the base must match the Clsid attribute above, since it selects the
         /// COM class that gets instantiated.
@@ -447,11 +447,11 @@ namespace AxShellBrowser
         public event System.EventHandler OnChange
         {
             // Synchronized locks on the instance, so concurrent add and remove calls cannot lose a
-            // handler from the combined delegate in be.
+            // handler from the combined delegate in onChangeEventHandler.
             [MethodImpl(MethodImplOptions.Synchronized)]
-            add { be = (System.EventHandler) System.Delegate.Combine(be, value); }
+            add { onChangeEventHandler = (System.EventHandler) System.Delegate.Combine(onChangeEventHandler, value); }
             [MethodImpl(MethodImplOptions.Synchronized)]
-            remove { be = (System.EventHandler) System.Delegate.Remove(be, value);}
+            remove { onChangeEventHandler = (System.EventHandler) System.Delegate.Remove(onChangeEventHandler, value);}
         }
         public virtual void AboutBox()
         {
@@ -506,7 +506,7 @@ namespace AxShellBrowser
 		/// </summary>
 		internal void RaiseOnOnChange(object sender, System.EventArgs e)
 		{
-			System.EventHandler handler = be;
+			System.EventHandler handler = onChangeEventHandler;
 			if (handler != null) handler(sender, e);
 		}
     }
