@@ -18,8 +18,6 @@ namespace AxShellBrowser {
             : base("17a18ab3-6dae-4fcf-affd-99ac25e34f44") {
         }
 
-        // OLE object wrappers
-
         [Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), DispId(202)]
         public virtual bool OperationAborted {
             get {
@@ -415,8 +413,6 @@ namespace AxShellBrowser {
             this.ocx.SetOptions(flag, include);
         }
 
-        // Handling events
-
         AxJamFileOperationEventMulticaster eventMulticaster;
 
         AxHost.ConnectionPointCookie cookie;
@@ -446,8 +442,6 @@ namespace AxShellBrowser {
             catch (Exception) {
             }
         }
-
-        // Attaching interfaces
 
         IJamFileOperation ocx = null;
 
