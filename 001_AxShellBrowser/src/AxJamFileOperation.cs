@@ -344,16 +344,14 @@ namespace AxShellBrowser {
             if ((this.ocx == null)) {
                 throw new InvalidActiveXStateException("execute", ActiveXInvokeKind.MethodInvoke);
             }
-            bool result = this.ocx.execute();
-            return result;
+            return this.ocx.execute();
         }
 
         public virtual int DrawTextBiDiModeFlagsReadingOnly() {
             if ((this.ocx == null)) {
                 throw new InvalidActiveXStateException("DrawTextBiDiModeFlagsReadingOnly", ActiveXInvokeKind.MethodInvoke);
             }
-            int result = this.ocx.DrawTextBiDiModeFlagsReadingOnly();
-            return result;
+            return this.ocx.DrawTextBiDiModeFlagsReadingOnly();
         }
 
         public virtual void InitiateAction() {
@@ -367,24 +365,21 @@ namespace AxShellBrowser {
             if ((this.ocx == null)) {
                 throw new InvalidActiveXStateException("IsRightToLeft", ActiveXInvokeKind.MethodInvoke);
             }
-            bool result = this.ocx.IsRightToLeft();
-            return result;
+            return this.ocx.IsRightToLeft();
         }
 
         public virtual bool UseRightToLeftReading() {
             if ((this.ocx == null)) {
                 throw new InvalidActiveXStateException("UseRightToLeftReading", ActiveXInvokeKind.MethodInvoke);
             }
-            bool result = this.ocx.UseRightToLeftReading();
-            return result;
+            return this.ocx.UseRightToLeftReading();
         }
 
         public virtual bool UseRightToLeftScrollBar() {
             if ((this.ocx == null)) {
                 throw new InvalidActiveXStateException("UseRightToLeftScrollBar", ActiveXInvokeKind.MethodInvoke);
             }
-            bool result = this.ocx.UseRightToLeftScrollBar();
-            return result;
+            return this.ocx.UseRightToLeftScrollBar();
         }
 
         public virtual void SetSubComponent(bool isSubComponent) {
@@ -402,8 +397,7 @@ namespace AxShellBrowser {
             if ((this.ocx == null)) {
                 throw new InvalidActiveXStateException("GetOptions", ActiveXInvokeKind.MethodInvoke);
             }
-            bool result = this.ocx.GetOptions(flag);
-            return result;
+            return this.ocx.GetOptions(flag);
         }
 
         public virtual void SetOptions(TJamFileOperationOptions flag, bool include) {

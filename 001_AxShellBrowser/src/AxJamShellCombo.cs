@@ -1101,8 +1101,7 @@ namespace AxShellBrowser
             }
             // The control returns an untyped object. Callers must know its actual type to use it,
             // because no cast is made here.
-            object DelphiControl_ = ocx.GetDelphiControl();
-            return DelphiControl_;
+            return ocx.GetDelphiControl();
         }
 
         public virtual void AddFolder(string path, int indent, bool persistent)

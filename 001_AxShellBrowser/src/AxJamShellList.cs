@@ -1339,8 +1339,7 @@ namespace AxShellBrowser
             {
                 throw new AxHost.InvalidActiveXStateException("ShowContextMenu", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.ShowContextMenu(x, y);
-            return returnValue;
+            return this.ocx.ShowContextMenu(x, y);
         }
         
         public virtual void CancelEdit()
@@ -1362,8 +1361,7 @@ namespace AxShellBrowser
             {
                 throw new AxHost.InvalidActiveXStateException("SelectedFilesSize", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            object returnValue = this.ocx.SelectedFilesSize();
-            return returnValue;
+            return this.ocx.SelectedFilesSize();
         }
         
         public virtual string GetFullPath(int index)
@@ -1372,8 +1370,7 @@ namespace AxShellBrowser
             {
                 throw new AxHost.InvalidActiveXStateException("GetFullPath", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.GetFullPath(index);
-            return returnValue;
+            return this.ocx.GetFullPath(index);
         }
         
         public virtual void FullRefresh()
@@ -1391,8 +1388,7 @@ namespace AxShellBrowser
             {
                 throw new AxHost.InvalidActiveXStateException("IsSpecialObject", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            ShellBrowser.TJamShellFolder returnValue = this.ocx.IsSpecialObject(index);
-            return returnValue;
+            return this.ocx.IsSpecialObject(index);
         }
         
         /// <summary>
@@ -1404,8 +1400,7 @@ namespace AxShellBrowser
             {
                 throw new AxHost.InvalidActiveXStateException("get_Items", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.get_Items(index);
-            return returnValue;
+            return this.ocx.get_Items(index);
         }
         
         public virtual int FindCaption(string value)
@@ -1414,8 +1409,7 @@ namespace AxShellBrowser
             {
                 throw new AxHost.InvalidActiveXStateException("FindCaption", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            int returnValue = this.ocx.FindCaption(value);
-            return returnValue;
+            return this.ocx.FindCaption(value);
         }
         
         public virtual bool IsFolder(int index)
@@ -1424,8 +1418,7 @@ namespace AxShellBrowser
             {
                 throw new AxHost.InvalidActiveXStateException("IsFolder", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.IsFolder(index);
-            return returnValue;
+            return this.ocx.IsFolder(index);
         }
         
         public virtual bool AlphaSort()
@@ -1434,8 +1427,7 @@ namespace AxShellBrowser
             {
                 throw new AxHost.InvalidActiveXStateException("AlphaSort", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.AlphaSort();
-            return returnValue;
+            return this.ocx.AlphaSort();
         }
         
         public virtual void Arrange(ShellBrowser.TListArrangement code)
@@ -1480,8 +1472,7 @@ namespace AxShellBrowser
             {
                 throw new AxHost.InvalidActiveXStateException("GetSearchString", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.GetSearchString();
-            return returnValue;
+            return this.ocx.GetSearchString();
         }
         
         public virtual bool IsEditing()
@@ -1490,8 +1481,7 @@ namespace AxShellBrowser
             {
                 throw new AxHost.InvalidActiveXStateException("IsEditing", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.IsEditing();
-            return returnValue;
+            return this.ocx.IsEditing();
         }
         
         public virtual void SelectAll()
@@ -1518,8 +1508,7 @@ namespace AxShellBrowser
             {
                 throw new AxHost.InvalidActiveXStateException("StringWidth", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            int returnValue = this.ocx.StringWidth(s);
-            return returnValue;
+            return this.ocx.StringWidth(s);
         }
         
         public virtual void UpdateItems(int firstIndex, int lastIndex)
@@ -1555,8 +1544,7 @@ namespace AxShellBrowser
             {
                 throw new AxHost.InvalidActiveXStateException("GetDelphiControl", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            object returnValue = this.ocx.GetDelphiControl();
-            return returnValue;
+            return this.ocx.GetDelphiControl();
         }
         
         public virtual void GoUp()
@@ -1578,8 +1566,7 @@ namespace AxShellBrowser
             {
                 throw new AxHost.InvalidActiveXStateException("CreateDir", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.CreateDir(name, editMode);
-            return returnValue;
+            return this.ocx.CreateDir(name, editMode);
         }
         
         /// <summary>
@@ -1592,8 +1579,7 @@ namespace AxShellBrowser
             {
                 throw new AxHost.InvalidActiveXStateException("InvokeCommandOnSelected", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.InvokeCommandOnSelected(command);
-            return returnValue;
+            return this.ocx.InvokeCommandOnSelected(command);
         }
         
         public virtual bool InvokeCommandOnFolder(string command)
@@ -1602,8 +1588,7 @@ namespace AxShellBrowser
             {
                 throw new AxHost.InvalidActiveXStateException("InvokeCommandOnFolder", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.InvokeCommandOnFolder(command);
-            return returnValue;
+            return this.ocx.InvokeCommandOnFolder(command);
         }
         
         public virtual ShellBrowser.TJamSelectionState GetItemSelectionState(int i)
@@ -1612,8 +1597,7 @@ namespace AxShellBrowser
             {
                 throw new AxHost.InvalidActiveXStateException("GetItemSelectionState", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            ShellBrowser.TJamSelectionState returnValue = this.ocx.GetItemSelectionState(i);
-            return returnValue;
+            return this.ocx.GetItemSelectionState(i);
         }
         
         public virtual void SmartRefresh()
