@@ -1008,7 +1008,7 @@ namespace AxShellBrowser
                 }
                 // The control exposes its font as an OLE font object; AxHost converts it to a
                 // WinForms Font on read and back on write.
-                return (Font) AxHost.GetFontFromIFont(this.ocx.Font);
+                return AxHost.GetFontFromIFont(this.ocx.Font);
             }
             set
             {
