@@ -576,8 +576,7 @@ namespace AxShellBrowser
                 {
                     throw new AxHost.InvalidActiveXStateException("Color", AxHost.ActiveXInvokeKind.PropertySet);
                 }
-                // The OLE colour is cast to uint to match the control's unsigned colour property.
-                this.ocx.Color = (uint) AxHost.GetOleColorFromColor(value);
+                this.ocx.Color = AxHost.GetOleColorFromColor(value);
             }
         }
 

@@ -149,7 +149,7 @@ namespace AxShellBrowser
                     // The control exposes its font as an OLE IFontDisp, and the AxHost helper
                     // converts it to a System.Drawing.Font. Each read therefore builds a new Font
                     // object, not the instance passed to the setter.
-                    return GetFontFromIFont((stdole.IFontDisp)ocx.Font);
+                    return GetFontFromIFont(ocx.Font);
                 }
                 else
                 {
