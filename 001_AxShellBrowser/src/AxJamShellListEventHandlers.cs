@@ -3,8 +3,8 @@ namespace AxShellBrowser {
     using System.Runtime.InteropServices.ComTypes;
 
     /// <summary>
-    /// Handler types for the shell list control's events; the data classes they carry come from the
-    /// ShellBrowser namespace.
+    /// Handler types for the shell list control's events; the data classes they carry are in
+    /// AxJamShellListEventArgs.cs, in this namespace.
     /// </summary>
     public delegate void IJamShellListEvents_OnAddItemEventHandler(object sender, IJamShellListEvents_OnAddItemEvent e);
 
