@@ -149,7 +149,7 @@ namespace AxShellBrowser
                     // The control exposes its font as an OLE IFontDisp, and the AxHost helper
                     // converts it to a System.Drawing.Font. Each read therefore builds a new Font
                     // object, not the instance passed to the setter.
-                    return GetFontFromIFont((stdole.IFontDisp)ocx.Font);
+                    return GetFontFromIFont(ocx.Font);
                 }
                 else
                 {
@@ -1101,8 +1101,7 @@ namespace AxShellBrowser
             }
             // The control returns an untyped object. Callers must know its actual type to use it,
             // because no cast is made here.
-            object DelphiControl_ = ocx.GetDelphiControl();
-            return DelphiControl_;
+            return ocx.GetDelphiControl();
         }
 
         public virtual void AddFolder(string path, int indent, bool persistent)

@@ -576,8 +576,7 @@ namespace AxShellBrowser
                 {
                     throw new AxHost.InvalidActiveXStateException("Color", AxHost.ActiveXInvokeKind.PropertySet);
                 }
-                // The OLE colour is cast to uint to match the control's unsigned colour property.
-                this.ocx.Color = (uint) AxHost.GetOleColorFromColor(value);
+                this.ocx.Color = AxHost.GetOleColorFromColor(value);
             }
         }
 
@@ -1008,7 +1007,7 @@ namespace AxShellBrowser
                 }
                 // The control exposes its font as an OLE font object; AxHost converts it to a
                 // WinForms Font on read and back on write.
-                return (Font) AxHost.GetFontFromIFont(this.ocx.Font);
+                return AxHost.GetFontFromIFont(this.ocx.Font);
             }
             set
             {
