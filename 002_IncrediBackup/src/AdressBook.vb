@@ -161,43 +161,43 @@ Public Class AdressBook
         If Not FileExist(imb) Then
             Exit Sub
         End If
-        Dim monb As String
+        Dim buffer As String
         Dim i As Object
         Dim Temp As Object
-        Dim Couille As Integer
+        Dim fileNumber As Integer
         Dim ContactChecked As Object
-        Dim posDB As Integer
+        Dim fileLength As Integer
         Dim Unicode2 As Boolean
         Dim j As Integer
         Unicode2 = False
-        monb = New String(Chr(0), 54)
+        buffer = New String(Chr(0), 54)
         ' FileLen gives the size in bytes, which bounds the record loop.
-        posDB = FileLen(imb)
+        fileLength = FileLen(imb)
         ' FreeFile supplies an unused file number, which FileClose later releases.
-        Couille = FreeFile()
-        FileOpen(Couille, imb, OpenMode.Binary, OpenAccess.Read)
-        monb = New String(Chr(0), 54)
-        FileGet(Couille, monb)
+        fileNumber = FreeFile()
+        FileOpen(fileNumber, imb, OpenMode.Binary, OpenAccess.Read)
+        buffer = New String(Chr(0), 54)
+        FileGet(fileNumber, buffer)
         i = 54
         ' The 54-byte header decides the layout: when its 27 characters from position 5 match this
         ' text, every record uses the wider version 2 layout, which reads each field through
         ' FormateUnicode.
-        If Mid(monb, 5, 27) = "Incredimail AB version 2.00" Then
+        If Mid(buffer, 5, 27) = "Incredimail AB version 2.00" Then
             Unicode2 = True
         End If
         j = 0
         ' i tracks bytes consumed, including the 54-byte header, and the loop stops once it
         ' reaches the file length. Every FileGet must be matched by the same increment of i.
-        While i < posDB
+        While i < fileLength
             ' A one-character buffer reads exactly one byte, the record marker.
-            monb = New String(Chr(0), 1)
-            FileGet(Couille, monb)
+            buffer = New String(Chr(0), 1)
+            FileGet(fileNumber, buffer)
             i += 1
             ' Each record starts with one marker byte. 100 or 102 means a contact body follows,
             ' and 102 marks it as deleted. 101 means a 93-byte block to skip. Any other byte is
             ' consumed alone and the scan moves to the next byte.
-            If Asc(monb) = 100 Or Asc(monb) = 102 Then
-                If (Asc(monb) = 102) Then
+            If Asc(buffer) = 100 Or Asc(buffer) = 102 Then
+                If (Asc(buffer) = 102) Then
                     ContactChecked = 1
                 Else
                     ContactChecked = 0
@@ -205,12 +205,12 @@ Public Class AdressBook
                 ' The body length must match the layout exactly, or every later marker byte is
                 ' read from the wrong place. It is 4915 bytes in version 2 and 2465 otherwise.
                 If Unicode2 Then
-                    monb = New String(Chr(0), 4915)
-                    FileGet(Couille, monb)
+                    buffer = New String(Chr(0), 4915)
+                    FileGet(fileNumber, buffer)
                     i += 4915
                 Else
-                    monb = New String(Chr(0), 2465)
-                    FileGet(Couille, monb)
+                    buffer = New String(Chr(0), 2465)
+                    FileGet(fileNumber, buffer)
                     i += 2465
                 End If
                 ' The array grows by one entry per contact body, whether or not the contact is
@@ -224,10 +224,10 @@ Public Class AdressBook
                 ' 16 = 2916.
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).Prenom = Mid(monb, 16, 100)
+                    mesAddressesIMH(j).Prenom = Mid(buffer, 16, 100)
                     mesAddressesIMH(j).Prenom = Trim(FormateUnicode(mesAddressesIMH(j).Prenom))
                 Else
-                    mesAddressesIMH(j).Prenom = Mid(monb, 16, 50)
+                    mesAddressesIMH(j).Prenom = Mid(buffer, 16, 50)
                 End If
                 ' Fields are fixed width and zero padded, so the text ends at the first Chr(0).
                 ' For "Ann" followed by zeros, InStr returns 4 and Left keeps 3 characters. When
@@ -236,28 +236,28 @@ Public Class AdressBook
                 If Temp > 0 Then mesAddressesIMH(j).Prenom = Left(mesAddressesIMH(j).Prenom, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).DeuxiemePrenom = Mid(monb, 116, 100)
+                    mesAddressesIMH(j).DeuxiemePrenom = Mid(buffer, 116, 100)
                     mesAddressesIMH(j).DeuxiemePrenom = Trim(FormateUnicode(mesAddressesIMH(j).DeuxiemePrenom))
                 Else
-                    mesAddressesIMH(j).DeuxiemePrenom = Mid(monb, 66, 50)
+                    mesAddressesIMH(j).DeuxiemePrenom = Mid(buffer, 66, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).DeuxiemePrenom, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).DeuxiemePrenom = Left(mesAddressesIMH(j).DeuxiemePrenom, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).Nom2Famille = Mid(monb, 216, 100)
+                    mesAddressesIMH(j).Nom2Famille = Mid(buffer, 216, 100)
                     mesAddressesIMH(j).Nom2Famille = Trim(FormateUnicode(mesAddressesIMH(j).Nom2Famille))
                 Else
-                    mesAddressesIMH(j).Nom2Famille = Mid(monb, 116, 50)
+                    mesAddressesIMH(j).Nom2Famille = Mid(buffer, 116, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).Nom2Famille, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).Nom2Famille = Left(mesAddressesIMH(j).Nom2Famille, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).NomAffichage = Mid(monb, 316, 100)
+                    mesAddressesIMH(j).NomAffichage = Mid(buffer, 316, 100)
                     mesAddressesIMH(j).NomAffichage = Trim(FormateUnicode(mesAddressesIMH(j).NomAffichage))
                 Else
-                    mesAddressesIMH(j).NomAffichage = Mid(monb, 166, 50)
+                    mesAddressesIMH(j).NomAffichage = Mid(buffer, 166, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).NomAffichage, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).NomAffichage = Left(mesAddressesIMH(j).NomAffichage, Temp - 1)
@@ -265,19 +265,19 @@ Public Class AdressBook
 
                     ' The e-mail field is four slots wide: 400 characters here, 200 in the older
                     ' layout.
-                    mesAddressesIMH(j).mail = Mid(monb, 416, 400)
+                    mesAddressesIMH(j).mail = Mid(buffer, 416, 400)
                     mesAddressesIMH(j).mail = Trim(FormateUnicode(mesAddressesIMH(j).mail))
                 Else
-                    mesAddressesIMH(j).mail = Mid(monb, 216, 200)
+                    mesAddressesIMH(j).mail = Mid(buffer, 216, 200)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).mail, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).mail = Left(mesAddressesIMH(j).mail, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).MonTitre = Mid(monb, 816, 100)
+                    mesAddressesIMH(j).MonTitre = Mid(buffer, 816, 100)
                     mesAddressesIMH(j).MonTitre = Trim(FormateUnicode(mesAddressesIMH(j).MonTitre))
                 Else
-                    mesAddressesIMH(j).MonTitre = Mid(monb, 416, 50)
+                    mesAddressesIMH(j).MonTitre = Mid(buffer, 416, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).MonTitre, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).MonTitre = Left(mesAddressesIMH(j).MonTitre, Temp - 1)
@@ -285,200 +285,200 @@ Public Class AdressBook
 
                     ' The notes field is the widest: 2000 characters here, 1000 in the older
                     ' layout, so every later field starts after it.
-                    mesAddressesIMH(j).Remarques = Mid(monb, 916, 2000)
+                    mesAddressesIMH(j).Remarques = Mid(buffer, 916, 2000)
                     mesAddressesIMH(j).Remarques = Trim(FormateUnicode(mesAddressesIMH(j).Remarques))
                 Else
-                    mesAddressesIMH(j).Remarques = Mid(monb, 466, 1000)
+                    mesAddressesIMH(j).Remarques = Mid(buffer, 466, 1000)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).Remarques, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).Remarques = Left(mesAddressesIMH(j).Remarques, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).MonTelephone = Mid(monb, 2916, 100)
+                    mesAddressesIMH(j).MonTelephone = Mid(buffer, 2916, 100)
                     mesAddressesIMH(j).MonTelephone = Trim(FormateUnicode(mesAddressesIMH(j).MonTelephone))
                 Else
-                    mesAddressesIMH(j).MonTelephone = Mid(monb, 1466, 50)
+                    mesAddressesIMH(j).MonTelephone = Mid(buffer, 1466, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).MonTelephone, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).MonTelephone = Left(mesAddressesIMH(j).MonTelephone, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).MaRue = Mid(monb, 3016, 100)
+                    mesAddressesIMH(j).MaRue = Mid(buffer, 3016, 100)
                     mesAddressesIMH(j).MaRue = Trim(FormateUnicode(mesAddressesIMH(j).MaRue))
                 Else
-                    mesAddressesIMH(j).MaRue = Mid(monb, 1516, 50)
+                    mesAddressesIMH(j).MaRue = Mid(buffer, 1516, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).MaRue, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).MaRue = Left(mesAddressesIMH(j).MaRue, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).MaVille = Mid(monb, 3116, 100)
+                    mesAddressesIMH(j).MaVille = Mid(buffer, 3116, 100)
                     mesAddressesIMH(j).MaVille = Trim(FormateUnicode(mesAddressesIMH(j).MaVille))
                 Else
-                    mesAddressesIMH(j).MaVille = Mid(monb, 1566, 50)
+                    mesAddressesIMH(j).MaVille = Mid(buffer, 1566, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).MaVille, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).MaVille = Left(mesAddressesIMH(j).MaVille, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).MaProvince = Mid(monb, 3216, 100)
+                    mesAddressesIMH(j).MaProvince = Mid(buffer, 3216, 100)
                     mesAddressesIMH(j).MaProvince = Trim(FormateUnicode(mesAddressesIMH(j).MaProvince))
                 Else
-                    mesAddressesIMH(j).MaProvince = Mid(monb, 1616, 50)
+                    mesAddressesIMH(j).MaProvince = Mid(buffer, 1616, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).MaProvince, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).MaProvince = Left(mesAddressesIMH(j).MaProvince, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).MonCodePostal = Mid(monb, 3316, 100)
+                    mesAddressesIMH(j).MonCodePostal = Mid(buffer, 3316, 100)
                     mesAddressesIMH(j).MonCodePostal = Trim(FormateUnicode(mesAddressesIMH(j).MonCodePostal))
                 Else
-                    mesAddressesIMH(j).MonCodePostal = Mid(monb, 1666, 50)
+                    mesAddressesIMH(j).MonCodePostal = Mid(buffer, 1666, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).MonCodePostal, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).MonCodePostal = Left(mesAddressesIMH(j).MonCodePostal, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).MonPays = Mid(monb, 3416, 100)
+                    mesAddressesIMH(j).MonPays = Mid(buffer, 3416, 100)
                     mesAddressesIMH(j).MonPays = Trim(FormateUnicode(mesAddressesIMH(j).MonPays))
                 Else
-                    mesAddressesIMH(j).MonPays = Mid(monb, 1716, 50)
+                    mesAddressesIMH(j).MonPays = Mid(buffer, 1716, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).MonPays, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).MonPays = Left(mesAddressesIMH(j).MonPays, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).MonFax = Mid(monb, 3516, 100)
+                    mesAddressesIMH(j).MonFax = Mid(buffer, 3516, 100)
                     mesAddressesIMH(j).MonFax = Trim(FormateUnicode(mesAddressesIMH(j).MonFax))
                 Else
-                    mesAddressesIMH(j).MonFax = Mid(monb, 1766, 50)
+                    mesAddressesIMH(j).MonFax = Mid(buffer, 1766, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).MonFax, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).MonFax = Left(mesAddressesIMH(j).MonFax, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).MonPortable = Mid(monb, 3616, 100)
+                    mesAddressesIMH(j).MonPortable = Mid(buffer, 3616, 100)
                     mesAddressesIMH(j).MonPortable = Trim(FormateUnicode(mesAddressesIMH(j).MonPortable))
                 Else
-                    mesAddressesIMH(j).MonPortable = Mid(monb, 1816, 50)
+                    mesAddressesIMH(j).MonPortable = Mid(buffer, 1816, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).MonPortable, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).MonPortable = Left(mesAddressesIMH(j).MonPortable, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).MaPageWeb = Mid(monb, 3716, 100)
+                    mesAddressesIMH(j).MaPageWeb = Mid(buffer, 3716, 100)
                     mesAddressesIMH(j).MaPageWeb = Trim(FormateUnicode(mesAddressesIMH(j).MaPageWeb))
                 Else
-                    mesAddressesIMH(j).MaPageWeb = Mid(monb, 1866, 50)
+                    mesAddressesIMH(j).MaPageWeb = Mid(buffer, 1866, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).MaPageWeb, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).MaPageWeb = Left(mesAddressesIMH(j).MaPageWeb, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).SctTel = Mid(monb, 3816, 100)
+                    mesAddressesIMH(j).SctTel = Mid(buffer, 3816, 100)
                     mesAddressesIMH(j).SctTel = Trim(FormateUnicode(mesAddressesIMH(j).SctTel))
                 Else
-                    mesAddressesIMH(j).SctTel = Mid(monb, 1916, 50)
+                    mesAddressesIMH(j).SctTel = Mid(buffer, 1916, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).SctTel, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).SctTel = Left(mesAddressesIMH(j).SctTel, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).SctNom = Mid(monb, 3916, 100)
+                    mesAddressesIMH(j).SctNom = Mid(buffer, 3916, 100)
                     mesAddressesIMH(j).SctNom = Trim(FormateUnicode(mesAddressesIMH(j).SctNom))
                 Else
-                    mesAddressesIMH(j).SctNom = Mid(monb, 1966, 50)
+                    mesAddressesIMH(j).SctNom = Mid(buffer, 1966, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).SctNom, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).SctNom = Left(mesAddressesIMH(j).SctNom, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).SctVille = Mid(monb, 4016, 100)
+                    mesAddressesIMH(j).SctVille = Mid(buffer, 4016, 100)
                     mesAddressesIMH(j).SctVille = Trim(FormateUnicode(mesAddressesIMH(j).SctVille))
                 Else
-                    mesAddressesIMH(j).SctVille = Mid(monb, 2016, 50)
+                    mesAddressesIMH(j).SctVille = Mid(buffer, 2016, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).SctVille, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).SctVille = Left(mesAddressesIMH(j).SctVille, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).SctProvince = Mid(monb, 4116, 100)
+                    mesAddressesIMH(j).SctProvince = Mid(buffer, 4116, 100)
                     mesAddressesIMH(j).SctProvince = Trim(FormateUnicode(mesAddressesIMH(j).SctProvince))
                 Else
-                    mesAddressesIMH(j).SctProvince = Mid(monb, 2066, 50)
+                    mesAddressesIMH(j).SctProvince = Mid(buffer, 2066, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).SctProvince, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).SctProvince = Left(mesAddressesIMH(j).SctProvince, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).SctRue = Mid(monb, 4216, 100)
+                    mesAddressesIMH(j).SctRue = Mid(buffer, 4216, 100)
                     mesAddressesIMH(j).SctRue = Trim(FormateUnicode(mesAddressesIMH(j).SctRue))
                 Else
-                    mesAddressesIMH(j).SctRue = Mid(monb, 2116, 50)
+                    mesAddressesIMH(j).SctRue = Mid(buffer, 2116, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).SctRue, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).SctRue = Left(mesAddressesIMH(j).SctRue, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).SctCodePostal = Mid(monb, 4316, 100)
+                    mesAddressesIMH(j).SctCodePostal = Mid(buffer, 4316, 100)
                     mesAddressesIMH(j).SctCodePostal = Trim(FormateUnicode(mesAddressesIMH(j).SctCodePostal))
                 Else
-                    mesAddressesIMH(j).SctCodePostal = Mid(monb, 2166, 50)
+                    mesAddressesIMH(j).SctCodePostal = Mid(buffer, 2166, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).SctCodePostal, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).SctCodePostal = Left(mesAddressesIMH(j).SctCodePostal, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).SctPays = Mid(monb, 4416, 100)
+                    mesAddressesIMH(j).SctPays = Mid(buffer, 4416, 100)
                     mesAddressesIMH(j).SctPays = Trim(FormateUnicode(mesAddressesIMH(j).SctPays))
                 Else
-                    mesAddressesIMH(j).SctPays = Mid(monb, 2216, 50)
+                    mesAddressesIMH(j).SctPays = Mid(buffer, 2216, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).SctPays, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).SctPays = Left(mesAddressesIMH(j).SctPays, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).SctTitre = Mid(monb, 4516, 100)
+                    mesAddressesIMH(j).SctTitre = Mid(buffer, 4516, 100)
                     mesAddressesIMH(j).SctTitre = Trim(FormateUnicode(mesAddressesIMH(j).SctTitre))
                 Else
-                    mesAddressesIMH(j).SctTitre = Mid(monb, 2266, 50)
+                    mesAddressesIMH(j).SctTitre = Mid(buffer, 2266, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).SctTitre, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).SctTitre = Left(mesAddressesIMH(j).SctTitre, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).SctFax = Mid(monb, 4616, 100)
+                    mesAddressesIMH(j).SctFax = Mid(buffer, 4616, 100)
                     mesAddressesIMH(j).SctFax = Trim(FormateUnicode(mesAddressesIMH(j).SctFax))
                 Else
-                    mesAddressesIMH(j).SctFax = Mid(monb, 2316, 50)
+                    mesAddressesIMH(j).SctFax = Mid(buffer, 2316, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).SctFax, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).SctFax = Left(mesAddressesIMH(j).SctFax, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).SctBipeur = Mid(monb, 4716, 100)
+                    mesAddressesIMH(j).SctBipeur = Mid(buffer, 4716, 100)
                     mesAddressesIMH(j).SctBipeur = Trim(FormateUnicode(mesAddressesIMH(j).SctBipeur))
                 Else
-                    mesAddressesIMH(j).SctBipeur = Mid(monb, 2366, 50)
+                    mesAddressesIMH(j).SctBipeur = Mid(buffer, 2366, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).SctBipeur, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).SctBipeur = Left(mesAddressesIMH(j).SctBipeur, Temp - 1)
                 If Unicode2 Then
 
-                    mesAddressesIMH(j).SctWeb = Mid(monb, 4816, 100)
+                    mesAddressesIMH(j).SctWeb = Mid(buffer, 4816, 100)
                     mesAddressesIMH(j).SctWeb = Trim(FormateUnicode(mesAddressesIMH(j).SctWeb))
                 Else
-                    mesAddressesIMH(j).SctWeb = Mid(monb, 2416, 50)
+                    mesAddressesIMH(j).SctWeb = Mid(buffer, 2416, 50)
                 End If
                 Temp = InStr(1, mesAddressesIMH(j).SctWeb, Chr(0))
                 If Temp > 0 Then mesAddressesIMH(j).SctWeb = Left(mesAddressesIMH(j).SctWeb, Temp - 1)
                 j += 1
-            ElseIf Asc(monb) = 101 Then
-                monb = New String(Chr(0), 93)
-                FileGet(Couille, monb)
+            ElseIf Asc(buffer) = 101 Then
+                buffer = New String(Chr(0), 93)
+                FileGet(fileNumber, buffer)
                 i += 93
             End If
         End While
-        FileClose(Couille)
+        FileClose(fileNumber)
     End Sub
 End Class
