@@ -13,8 +13,8 @@ Public Class accounts
         Dim mySubKeys() As String
         Dim myKey As RegistryKey
 
-        Dim Temp As String
-        Dim Temp2 As RegistryKey
+        Dim defaultIdentity As String
+        Dim identityKey As RegistryKey
 
 
         Try
@@ -36,8 +36,8 @@ Public Class accounts
                 Throw New InvalidOperationException("Invalid Operation")
             End If
             ' The key's default value must be set; otherwise no identity is read.
-            Temp = myKey.GetValue("")
-            If String.IsNullOrEmpty(Temp) Then
+            defaultIdentity = myKey.GetValue("")
+            If String.IsNullOrEmpty(defaultIdentity) Then
                 Throw New InvalidOperationException("Invalid Operation")
             End If
             mySubKeys = myKey.GetSubKeyNames
@@ -46,12 +46,11 @@ Public Class accounts
             Me.nBAccounts = myKey.SubKeyCount
             i = 0
             For Each subKey As String In mySubKeys
-                Temp2 = myKey
-                Temp2 = Temp2.OpenSubKey(subKey, False)
+                identityKey = myKey.OpenSubKey(subKey, False)
                 ReDim Preserve mesComptesMail(i)
                 mesComptesMail(i) = New AccountHeader
                 mesComptesMail(i).id = subKey
-                mesComptesMail(i).identity = remplaceCarac(CStr(Temp2.GetValue("Identity")))
+                mesComptesMail(i).identity = remplaceCarac(CStr(identityKey.GetValue("Identity")))
 
                 ' If we could not retrieve an identity name for that account force it to the account ID
                 If String.IsNullOrEmpty(mesComptesMail(i).identity) Then
@@ -59,9 +58,9 @@ Public Class accounts
                 End If
 
                 ' A missing IMRG1 value converts to 0.
-                mesComptesMail(i).genre = CInt(Temp2.GetValue("IMRG1"))
+                mesComptesMail(i).genre = CInt(identityKey.GetValue("IMRG1"))
                 mesComptesMail(i).retrieveMailAccounts()
-                Temp2.Close()
+                identityKey.Close()
                 i = i + 1
             Next
             myKey.Close()
@@ -168,7 +167,7 @@ Public Class AccountHeader
             Dim mySubKeys() As String
             Dim myKey As RegistryKey
             Dim mySubKey As String
-            Dim Temp2 As RegistryKey
+            Dim accountKey As RegistryKey
 
 
             myKey = Registry.CurrentUser.OpenSubKey("Software\Incredimail\Identities")
@@ -189,19 +188,18 @@ Public Class AccountHeader
             Me.nBMails = myKey.SubKeyCount
             i = 0
             For Each mySubKey In mySubKeys
-                Temp2 = myKey
-                Temp2 = Temp2.OpenSubKey(mySubKey, False)
+                accountKey = myKey.OpenSubKey(mySubKey, False)
 
 
                 ReDim Preserve MesMails(i)
                 MesMails(i) = New account
                 MesMails(i).id = mySubKey
-                MesMails(i).name = remplaceCarac(CStr(Temp2.GetValue("DisplayName")))
-                MesMails(i).mail = CStr(Temp2.GetValue("EmailAddress"))
-                MesMails(i).pop = CStr(Temp2.GetValue("PopServer"))
-                MesMails(i).popAcc = CStr(Temp2.GetValue("PopAccount"))
-                MesMails(i).smtp = CStr(Temp2.GetValue("SmtpServer"))
-                Temp2.Close()
+                MesMails(i).name = remplaceCarac(CStr(accountKey.GetValue("DisplayName")))
+                MesMails(i).mail = CStr(accountKey.GetValue("EmailAddress"))
+                MesMails(i).pop = CStr(accountKey.GetValue("PopServer"))
+                MesMails(i).popAcc = CStr(accountKey.GetValue("PopAccount"))
+                MesMails(i).smtp = CStr(accountKey.GetValue("SmtpServer"))
+                accountKey.Close()
 
                 i = (i + 1)
             Next
@@ -277,29 +275,27 @@ Public Class AccountHeader
     End Sub
     Private Sub scanMailFoldersIMH()
         Dim msg As String
-        Dim SaveApp As String
+        Dim storePath As String
         Dim i As Integer = 0
         ' A failing statement is skipped and the scan goes on with the next one.
         On Error Resume Next
-        SaveApp = variables.appPath
-        If Right$(SaveApp, 1) <> "\" Then
-            SaveApp = SaveApp & "\"
+        storePath = variables.appPath
+        If Right$(storePath, 1) <> "\" Then
+            storePath = storePath & "\"
         End If
-        SaveApp = SaveApp & "Identities\"
-        SaveApp = SaveApp & Me.id
-        SaveApp = SaveApp & "\Message Store\"
+        storePath = storePath & "Identities\"
+        storePath = storePath & Me.id
+        storePath = storePath & "\Message Store\"
         Dim L As Int32
         Dim Res As Int32
         Dim file1 As WIN32_FIND_DATA
 
         Dim Ret As Int32
         'scan file('s
-        Res = FindFirstFile(SaveApp & "*.imh", file1)
+        Res = FindFirstFile(storePath & "*.imh", file1)
         ' strip the terminating chr$(0)
-        Dim pouetpouet As Int32 = -1
-        Dim pouet As Int32 = 0
         ' -1 is the invalid handle value, returned when no .imh file matches.
-        If Res <> pouetpouet Then
+        If Res <> MAXDWORD Then
             L = Res
             ' The name is NUL-terminated inside the fixed 260-character buffer, so only the
             ' characters before the first NUL are kept.
