@@ -67,7 +67,7 @@ Public Class backup
         Dim iCurrentAccount As Integer
         Dim currentIdentity As String
         For iCurrentAccount = 0 To main.mAccounts.nBAccounts - 1
-            currentIdentity = main.mAccounts.mesComptesMail(iCurrentAccount).id.ToString()
+            currentIdentity = main.mAccounts.mesComptesMail(iCurrentAccount).id
             ' Identities whose IsValid value is 0 are skipped. A missing identity key counts as
             ' invalid, and a missing IsValid value counts as valid.
             If Not CheckifIdentityIsValid(currentIdentity) Then
@@ -150,7 +150,7 @@ Public Class backup
                 Return
             End If
 
-            currentOutPath = explorerdir1.SelectedFolder.ToString()
+            currentOutPath = explorerdir1.SelectedFolder
         End If
 
         ' Moving to step 3 makes affichePanel start the save thread.
@@ -241,30 +241,26 @@ Public Class backup
             Dim chemindefaut As String
             ' The name has the form yyyy-MM-dd- IncrediBackup - <account>.ibk in the chosen
             ' folder.
-            Dim titi As String = currentOutPath + Now.Year.ToString + "-" + Format(Now.Month, "#00") + "-" + Format(Now.Day, "#00") + "- IncrediBackup - " + currentUserString + ".ibk"
-            Dim compteur As Boolean = True
+            chemindefaut = currentOutPath + Now.Year.ToString + "-" + Format(Now.Month, "#00") + "-" + Format(Now.Day, "#00") + "- IncrediBackup - " + currentUserString + ".ibk"
+            Dim nameTaken As Boolean = True
             Dim increment As Integer = 0
-            chemindefaut = titi
 
             ' On a name clash, " (0)" is inserted before .ibk, then " (1)" and so on, until the
             ' name is unused.
-            While compteur = True
+            While nameTaken = True
 
-                compteur = functionsModule.FileExist(chemindefaut)
-                If compteur = True Then
+                nameTaken = functionsModule.FileExist(chemindefaut)
+                If nameTaken = True Then
                     chemindefaut = currentOutPath + Now.Year.ToString + "-" + Format(Now.Month, "#00") + "-" + Format(Now.Day, "#00") + "- IncrediBackup - " + currentUserString + " (" + increment.ToString + ").ibk"
                     increment += 1
                 End If
             End While
 
-            titi = chemindefaut
-
             Dim internalBackupData As String = variables.appPath
             If Mid(internalBackupData, internalBackupData.Length, 1) <> "\" Then internalBackupData = internalBackupData & "\"
 
             ' Content folder names come from a resource string, separated by semicolons.
-            Dim listfolder As String = My.Resources.Strings.IncludeFoldersInZip.ToString
-            Dim listfolderT() As String = Split(listfolder, ";")
+            Dim listfolderT() As String = Split(My.Resources.Strings.IncludeFoldersInZip, ";")
 
             If Not FolderExists(internalBackupData) Then Return
 
