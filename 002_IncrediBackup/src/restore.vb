@@ -63,7 +63,7 @@ Public Class restore
         myOutZip = ""
 
         'On remplit la liste
-        Dim bind As String
+        Dim identityId As String
         Dim idAccind As Integer
 
         List1.Items.Add(GetLangString("RestoreNewIdentity"))
@@ -74,10 +74,10 @@ Public Class restore
 
         For idAccind = 0 To My.Forms.main.mAccounts.nBAccounts - 1
 
-            bind = My.Forms.main.mAccounts.mesComptesMail(idAccind).id.ToString
+            identityId = My.Forms.main.mAccounts.mesComptesMail(idAccind).id.ToString
 
             'Do not add unexisting Identities. They do not contain accountsAll
-            If Me.CheckifIdentityIsValid(bind) Then List1.Items.Add(My.Forms.main.mAccounts.mesComptesMail(idAccind).identity) : listIds.Add(bind)
+            If Me.CheckifIdentityIsValid(identityId) Then List1.Items.Add(My.Forms.main.mAccounts.mesComptesMail(idAccind).identity) : listIds.Add(identityId)
 
         Next idAccind
         Button2_Click(Me, EventArgs.Empty)
@@ -99,16 +99,16 @@ Public Class restore
 
         Dim bIsValid As Boolean = False
         Dim tmpRegVal As Integer = 1
-        Dim tmpRegKey2 As Microsoft.Win32.RegistryKey
+        Dim identityKey As Microsoft.Win32.RegistryKey
 
         Try
 
-            tmpRegKey2 = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Incredimail\Identities\" & sCurrentExistingIdentity)
+            identityKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Incredimail\Identities\" & sCurrentExistingIdentity)
 
-            If tmpRegKey2 Is Nothing Then Throw New InvalidOperationException("Invalid Operation")
+            If identityKey Is Nothing Then Throw New InvalidOperationException("Invalid Operation")
 
-            tmpRegVal = CType(tmpRegKey2.GetValue("IsValid", 1), Integer)
-            tmpRegKey2.Close()
+            tmpRegVal = CType(identityKey.GetValue("IsValid", 1), Integer)
+            identityKey.Close()
             If tmpRegVal Then bIsValid = True
 
             Return bIsValid
@@ -339,20 +339,20 @@ Public Class restore
             Using sr As System.IO.StreamReader = New System.IO.StreamReader(appPath & "Identities\" & sChosenResotreIndetityGUID & "\RegDetails.txt", True)
                 Dim sOldIMKey As String
                 sOldIMKey = sr.ReadLine
-                Dim sNegatedSubKey As String
+                Dim sKeyPath As String
                 While Not sr.EndOfStream
 
-                    sNegatedSubKey = sr.ReadLine
-                    sNegatedSubKey = sNegatedSubKey.Replace(sOldIMKey, sChosenResotreIndetityGUID)
+                    sKeyPath = sr.ReadLine
+                    sKeyPath = sKeyPath.Replace(sOldIMKey, sChosenResotreIndetityGUID)
                     ' Only values of the restored identity's own key and its subkeys are written.
-                    Dim bInIdentity As Boolean = (sNegatedSubKey & "\").StartsWith("HKEY_CURRENT_USER\Software\Incredimail\Identities\" & sChosenResotreIndetityGUID & "\", StringComparison.OrdinalIgnoreCase)
+                    Dim bInIdentity As Boolean = (sKeyPath & "\").StartsWith("HKEY_CURRENT_USER\Software\Incredimail\Identities\" & sChosenResotreIndetityGUID & "\", StringComparison.OrdinalIgnoreCase)
 
-                    Dim sNegatedValue As String
-                    sNegatedValue = sr.ReadLine
+                    Dim sValueName As String
+                    sValueName = sr.ReadLine
 
-                    Dim negatedContentKeyKind As Microsoft.Win32.RegistryValueKind = CType(CInt(sr.ReadLine), Microsoft.Win32.RegistryValueKind)
+                    Dim valueKind As Microsoft.Win32.RegistryValueKind = CType(CInt(sr.ReadLine), Microsoft.Win32.RegistryValueKind)
 
-                    If Microsoft.Win32.RegistryValueKind.Binary = negatedContentKeyKind Then
+                    If Microsoft.Win32.RegistryValueKind.Binary = valueKind Then
                         Dim binDataLen As Integer = sr.ReadLine
                         Dim binData(0 To (binDataLen - 1)) As Byte
 
@@ -360,12 +360,12 @@ Public Class restore
                             binData(k) = sr.ReadLine
                         Next
 
-                        If bInIdentity Then Microsoft.Win32.Registry.SetValue(sNegatedSubKey, sNegatedValue, binData, negatedContentKeyKind)
+                        If bInIdentity Then Microsoft.Win32.Registry.SetValue(sKeyPath, sValueName, binData, valueKind)
 
                     Else
 
-                        Dim negatedContentKey As String = sr.ReadLine
-                        If bInIdentity Then Microsoft.Win32.Registry.SetValue(sNegatedSubKey, sNegatedValue, negatedContentKey, negatedContentKeyKind)
+                        Dim valueData As String = sr.ReadLine
+                        If bInIdentity Then Microsoft.Win32.Registry.SetValue(sKeyPath, sValueName, valueData, valueKind)
 
                     End If
 
@@ -378,10 +378,10 @@ Public Class restore
                 My.Computer.Registry.CurrentUser.CreateSubKey("Software\Incredimail\Identities\" & sChosenResotreIndetityGUID)
 
                 'Give the newly created Identity a free name
-                Dim tempstr As String = GetLangString("DefResotedIdentityName")
-                FindNextNewIdentityName(tempstr)
+                Dim newIdentityName As String = GetLangString("DefResotedIdentityName")
+                FindNextNewIdentityName(newIdentityName)
 
-                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Incredimail\Identities\" & sChosenResotreIndetityGUID, "Identity", tempstr)
+                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Incredimail\Identities\" & sChosenResotreIndetityGUID, "Identity", newIdentityName)
             End If
 
             'initialize the Accounts rkey List
