@@ -74,7 +74,7 @@ Public Class restore
 
         For idAccind = 0 To My.Forms.main.mAccounts.nBAccounts - 1
 
-            identityId = My.Forms.main.mAccounts.mesComptesMail(idAccind).id.ToString
+            identityId = My.Forms.main.mAccounts.mesComptesMail(idAccind).id
 
             'Do not add unexisting Identities. They do not contain accountsAll
             If Me.CheckifIdentityIsValid(identityId) Then List1.Items.Add(My.Forms.main.mAccounts.mesComptesMail(idAccind).identity) : listIds.Add(identityId)
@@ -155,9 +155,7 @@ Public Class restore
             If nSelectedIndex <> 0 Then
                 currentUserID = listIds(currentUser - 1)
                 Dim resultat As New Integer
-                Dim Reponse As String = ""
-                Reponse = String.Format(GetLangString("RestoreExistingWarn"), currentUserString, currentUserString)
-                resultat = MsgBox(Reponse, MsgBoxStyle.OkCancel, GetLangString("MainCaption"))
+                resultat = MsgBox(String.Format(GetLangString("RestoreExistingWarn"), currentUserString, currentUserString), MsgBoxStyle.OkCancel, GetLangString("MainCaption"))
                 If resultat <> MsgBoxResult.Ok Then
                     Exit Sub
                 End If
@@ -171,9 +169,7 @@ Public Class restore
 
                 od1.FileName = ""
                 If od1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    Dim xt As String
-                    xt = Path.GetExtension(od1.FileName.ToString)
-                    If xt.ToString.ToLower = ".ibk" Then ibValid = True
+                    If Path.GetExtension(od1.FileName).ToLower = ".ibk" Then ibValid = True
                     If Not (ibValid) Then MsgBox(GetLangString("IBFileNotValid"), MsgBoxStyle.OkOnly, GetLangString("MainCaption"))
 
                 Else : bCancel = True
@@ -194,7 +190,7 @@ Public Class restore
             End If
 
             Dim result As Long = MsgBox(GetLangString("RestoreConfirm"), MsgBoxStyle.OkCancel, GetLangString("MainCaption"))
-            If result = 1 Then
+            If result = MsgBoxResult.Ok Then
                 myOutZip = od1.FileName
             Else
                 Me._saveCanceled = True
@@ -261,9 +257,8 @@ Public Class restore
             If bRestoreAsNew Then
 
                 Dim possibleId As System.Guid = System.Guid.NewGuid()
-                Dim tempString As String = "{" & possibleId.ToString() & "}"
                 ' Lower case, as Mono's registry gives back key names, so the folder matches the id read back.
-                sChosenResotreIndetityGUID = tempString.ToLower
+                sChosenResotreIndetityGUID = ("{" & possibleId.ToString() & "}").ToLower
 
             Else
                 'Restore over existing Identity
@@ -303,9 +298,7 @@ Public Class restore
                 Next
 
                 'Kill background IncrediMail processes if any
-                Dim sKill As String = My.Resources.Strings.KillDuringRestore.ToString()
-                Dim sKillMsg As String = GetLangString("KillDuringRestore")
-                Call DetectAndKillIMProc(sKillMsg)
+                Call DetectAndKillIMProc(GetLangString("KillDuringRestore"))
 
                 'If Restore of existing account, then rename target identity GUID to old...
                 'Required by Incredi so it can overwrites data
