@@ -88,7 +88,7 @@ Module functionsModule
         Dim ChaineRep As String
         Dim i, j As Integer
         Dim Desc(9) As String
-        Dim Vrai As Boolean
+        Dim isForbidden As Boolean
 
         Desc(1) = "\"
         Desc(2) = "/"
@@ -102,15 +102,15 @@ Module functionsModule
         ChaineRep = ""
 
         For i = 1 To Len(Chaine)
-            Vrai = False
+            isForbidden = False
             For j = 1 To 9
                 If Mid(Chaine, i, 1) = Desc(j) Then
-                    Vrai = True
+                    isForbidden = True
                     Exit For
                 End If
             Next j
 
-            If Vrai = False Then
+            If isForbidden = False Then
                 ChaineRep = ChaineRep & Mid(Chaine, i, 1)
             Else
                 ChaineRep = ChaineRep & " "
@@ -219,12 +219,12 @@ Module functionsModule
     ''' string is also changed. For example, "a-b.c" becomes "a_b_c".
     ''' </summary>
     Function replaceUnrecognized(ByRef iString As String) As String
-        Dim tmpString As String
-        tmpString = "0123456789abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLMNOPQRSTUVWXYZ_ "
+        Dim allowedChars As String
+        allowedChars = "0123456789abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLMNOPQRSTUVWXYZ_ "
         For i As Integer = 1 To Len(iString)
             Dim isAuthorised As Boolean = False
-            For j As Integer = 1 To Len(tmpString)
-                If Mid(iString, i, 1) = Mid(tmpString, j, 1) Then
+            For j As Integer = 1 To Len(allowedChars)
+                If Mid(iString, i, 1) = Mid(allowedChars, j, 1) Then
                     isAuthorised = True
                     Exit For
                 End If
@@ -309,7 +309,6 @@ Module functionsModule
 
                 Dim keyName As String = ""
                 Dim nIndex As Integer = 0
-                Dim key As RegistryKey = Nothing
                 bFound = False
                 While (bFound = False) And (nIndex < arrayNames.Length)
                     keyName = arrayNames(nIndex)
@@ -341,11 +340,9 @@ Module functionsModule
 
     End Sub
     Function GetLangString(ByVal sStringLang As String) As String
-        Dim sRet As String = ""
         ' The key must exist. A missing key makes GetString return Nothing, and ToString then
         ' throws.
-        sRet = My.Resources.Strings_fr.ResourceManager.GetString(sStringLang).ToString
-        Return sRet
+        Return My.Resources.Strings_fr.ResourceManager.GetString(sStringLang).ToString
     End Function
 
 End Module
