@@ -169,7 +169,7 @@ Public Class exportEML
     ''' </summary>
     Private Sub scanIMHFolders()
         On Error Resume Next
-        Dim tmpR, laLe As String
+        Dim tmpR, fileName As String
         Dim Fattr, Fstart As Integer
         tmpR = appPath
         If Mid(tmpR, tmpR.Length, 1) <> "\" Then tmpR = tmpR & "\"
@@ -187,18 +187,18 @@ Public Class exportEML
             Dim findres As Integer
             Fstart = myhand
             ' The name is cut at the first null character of the fixed 260-character buffer.
-            laLe = Strings.Left(Fich_att.cFileName, InStr(Fich_att.cFileName, vbNullChar) - 1)
-            Do While laLe <> ""
+            fileName = Strings.Left(Fich_att.cFileName, InStr(Fich_att.cFileName, vbNullChar) - 1)
+            Do While fileName <> ""
                 Fattr = Fich_att.dwFileAttributes
                 If Fattr And vbDirectory Then 'it's a directory
-                    If (laLe <> ".." And laLe <> ".") Then
+                    If (fileName <> ".." And fileName <> ".") Then
                         'yes it's a directory but pass, no subfolder to IMH files
                     End If
                 Else
-                    If Not Strings.Left(laLe, 5) = "_#im_" Then
+                    If Not Strings.Left(fileName, 5) = "_#im_" Then
                         lItem = New ListViewItem
                         ' Removes the 4-character extension, so "Inbox.imh" becomes "Inbox".
-                        lItem.Text = Strings.Left(laLe, laLe.Length - 4)
+                        lItem.Text = Strings.Left(fileName, fileName.Length - 4)
                         lItem.ImageIndex = 1
                         lItem.Checked = True
                         lSub = New ListViewItem.ListViewSubItem
@@ -209,7 +209,7 @@ Public Class exportEML
                         cheminMail = appPath
                         If Mid(cheminMail, cheminMail.Length, 1) <> "\" Then cheminMail = cheminMail & "\"
                         cheminMail = cheminMail & "Identities\"
-                        cheminMail = cheminMail & main.mAccounts.mesComptesMail(currentUser).id & "\Message Store\" & Strings.Left(laLe, laLe.Length - 4) & ".imm"
+                        cheminMail = cheminMail & main.mAccounts.mesComptesMail(currentUser).id & "\Message Store\" & Strings.Left(fileName, fileName.Length - 4) & ".imm"
                         If FileExist(cheminMail) = False Then
                             lSub.Text = "0 KB"
                         Else
@@ -219,7 +219,7 @@ Public Class exportEML
                         lItem.SubItems.Add(lSub)
 
                         lSub = New ListViewItem.ListViewSubItem
-                        lSub.Text = Strings.Left(laLe, laLe.Length - 4)
+                        lSub.Text = Strings.Left(fileName, fileName.Length - 4)
                         lItem.SubItems.Add(lSub)
 
                         ListView1.Items.Add(lItem)
@@ -227,7 +227,7 @@ Public Class exportEML
                 End If
                 findres = FindNextFile(myhand, Fich_att)
                 If findres <> 0 Then
-                    laLe = Strings.Left(Fich_att.cFileName, InStr(Fich_att.cFileName, vbNullChar) - 1)
+                    fileName = Strings.Left(Fich_att.cFileName, InStr(Fich_att.cFileName, vbNullChar) - 1)
                     Fattr = Fich_att.dwFileAttributes
                 Else
                     Exit Do
@@ -402,25 +402,25 @@ Public Class exportEML
                         If FileExist(cheminMail) = False Then
                             Throw New FileNotFoundException(cheminMail)
                         End If
-                        Dim compteur2 As Integer
-                        compteur2 = 1
+                        Dim rowNumber As Integer
+                        rowNumber = 1
                         Using connexion As New SQLiteConnection()
                             'Set connection string (SQLite).
                             connexion.ConnectionString = "Data Source=" & cheminMail & ";"
                             'Open Connection.
                             connexion.Open()
 
-                            Dim commande2 As SQLite.SQLiteCommand
-                            commande2 = connexion.CreateCommand
+                            Dim countCommand As SQLite.SQLiteCommand
+                            countCommand = connexion.CreateCommand
                             'count folder messages
-                            commande2.CommandText = "SELECT count(*) FROM Headers WHERE ContainerID=@containerId ORDER BY ReceivedDate DESC"
+                            countCommand.CommandText = "SELECT count(*) FROM Headers WHERE ContainerID=@containerId ORDER BY ReceivedDate DESC"
                             ' ContainerID comes from the hidden fourth column, which
                             ' scanDB3Folders fills with containerId.
-                            commande2.Parameters.AddWithValue("@containerId", ListView1.Items(i).SubItems(3).Text)
+                            countCommand.Parameters.AddWithValue("@containerId", ListView1.Items(i).SubItems(3).Text)
                             Dim maxFolder As Integer
                             ' The count drives only ProgressBar1.Maximum. ORDER BY has no effect
                             ' on a count.
-                            maxFolder = commande2.ExecuteScalar
+                            maxFolder = countCommand.ExecuteScalar
 
 
                             Dim commande As SQLiteCommand
@@ -444,7 +444,7 @@ Public Class exportEML
                                 If mcancel = True Then
                                     Exit Sub
                                 End If
-                                ' Skipped rows still advance compteur2 (at 905), so output numbers
+                                ' Skipped rows still advance rowNumber (at 905), so output numbers
                                 ' follow the row position in the query.
                                 If rdr(1) <> "" Then
                                     Dim isDeleted As Integer
@@ -470,16 +470,16 @@ Public Class exportEML
                                                 Exit Sub
                                             End If
                                         End If
-                                        ' compteur2 becomes the file prefix, so row 5 is written
+                                        ' rowNumber becomes the file prefix, so row 5 is written
                                         ' as "00005 - subject.eml".
-                                        openEmail(MsgPos, Msize, Label3.Text, compteur2, ListView1.Items(i).Text, chPath & nomDossier)
-                                        Label9.Text = "Extract progression: " & compteur2.ToString & " / " & maxFolder.ToString
-                                        ProgressBar1.Value = compteur2
+                                        openEmail(MsgPos, Msize, Label3.Text, rowNumber, ListView1.Items(i).Text, chPath & nomDossier)
+                                        Label9.Text = "Extract progression: " & rowNumber.ToString & " / " & maxFolder.ToString
+                                        ProgressBar1.Value = rowNumber
                                         Application.DoEvents()
                                         compteDemo = compteDemo + 1
                                     End If
                                 End If
-                                compteur2 = compteur2 + 1
+                                rowNumber = rowNumber + 1
                             Loop
                             connexion.Close()
                         End Using
@@ -759,15 +759,15 @@ Public Class exportEML
                 FileGet(1, TestS)
                 navig = navig + 4
                 Dim msgSize As Integer
-                ' msgSize and pttor are the length and byte offset of the raw message inside the
+                ' msgSize and msgPos are the length and byte offset of the raw message inside the
                 ' folder's .imm file. They are passed to openEmail as its size and position
                 ' arguments.
                 msgSize = CVLLittleEndian(TestS)
                 TestS = New String(Chr(0), 4)
                 FileGet(1, TestS)
                 navig = navig + 4
-                Dim pttor
-                pttor = CVLLittleEndian(TestS)
+                Dim msgPos
+                msgPos = CVLLittleEndian(TestS)
                 TestS = New String(Chr(0), 4)
                 FileGet(1, TestS)
                 navig = navig + 4
@@ -778,9 +778,9 @@ Public Class exportEML
                 dateT = CVLLittleEndian(TestS)
                 ' Display only: the sender is cut at the first "<", so "Name <x@y>" becomes "Name
                 ' ". With no "<", UBound is 0 and the text is kept.
-                Dim uno() As String = Split(msgFrom, "<", , CompareMethod.Binary)
-                If UBound(uno) > 0 Then
-                    msgFrom = uno(0)
+                Dim fromParts() As String = Split(msgFrom, "<", , CompareMethod.Binary)
+                If UBound(fromParts) > 0 Then
+                    msgFrom = fromParts(0)
                 End If
                 Label4.Text = msgFrom
                 Label3.Text = lsubj
@@ -814,7 +814,7 @@ Public Class exportEML
                             ' numbers follow the record's position in the .imh file. A message
                             ' that cannot be written ends the export with its error.
                             On Error GoTo 0
-                            openEmail(pttor, msgSize, mySubj, comptFich, Fich, chemOut)
+                            openEmail(msgPos, msgSize, mySubj, comptFich, Fich, chemOut)
                             On Error Resume Next
                         End If
                 End If
@@ -989,8 +989,8 @@ Public Class exportEML
                 TestS = New String(Chr(0), 4)
                 FileGet(1, TestS)
                 navig = navig + 4
-                Dim pttor As Object
-                pttor = CVLLittleEndian(TestS)
+                Dim msgPos As Object
+                msgPos = CVLLittleEndian(TestS)
                 TestS = New String(Chr(0), 4)
                 FileGet(1, TestS)
                 navig = navig + 4
@@ -999,9 +999,9 @@ Public Class exportEML
                 navig = navig + 4
                 Dim dateT As Object
                 dateT = CVLLittleEndian(TestS)
-                Dim uno() As String = Split(msgFrom, "<", , CompareMethod.Binary)
-                If UBound(uno) > 0 Then
-                    msgFrom = uno(0)
+                Dim fromParts() As String = Split(msgFrom, "<", , CompareMethod.Binary)
+                If UBound(fromParts) > 0 Then
+                    msgFrom = fromParts(0)
                 End If
             End If
         Loop
@@ -1075,11 +1075,11 @@ Public Class exportEML
         subject = StripSpecialChars(subject, CompareMethod.Text, "&#{}[]()-|_@°=+*%!?,.;/:'""", "")
         subject = replaceUnrecognized(subject)
 
-        Dim chout2 As String
-        chout2 = saveIn
-        If Mid(chout2, chout2.Length, 1) <> "\" Then chout2 = chout2 & "\"
+        Dim emlPath As String
+        emlPath = saveIn
+        If Mid(emlPath, emlPath.Length, 1) <> "\" Then emlPath = emlPath & "\"
         ' "#00000" pads the index to five digits, so 42 becomes "00042".
-        chout2 = chout2 & Format(index, "#00000") & " - " & remplaceCarac(subject) & ".eml"
+        emlPath = emlPath & Format(index, "#00000") & " - " & remplaceCarac(subject) & ".eml"
 
 
         Dim sr As StreamReader
@@ -1091,7 +1091,7 @@ Public Class exportEML
 
 
         Dim objWriter As StreamWriter
-        objWriter = New StreamWriter(chout2, False, System.Text.Encoding.Default)
+        objWriter = New StreamWriter(emlPath, False, System.Text.Encoding.Default)
         objWriter.NewLine = vbCrLf
 
         'et le feuilleter ligne par ligne
