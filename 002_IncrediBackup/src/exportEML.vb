@@ -126,7 +126,7 @@ Public Class exportEML
         If StepInt = 3 Then
             If String.IsNullOrEmpty(explorerdir1.SelectedFolder) = False Then
                 If (FolderExists(explorerdir1.SelectedFolder) = True) Then
-                    cheminSortie = explorerdir1.SelectedFolder.ToString
+                    cheminSortie = explorerdir1.SelectedFolder
                 Else
                     Exit Sub
                 End If
@@ -431,8 +431,6 @@ Public Class exportEML
                             commande.Parameters.AddWithValue("@containerId", ListView1.Items(i).SubItems(3).Text)
                             Dim rdr As SQLite.SQLiteDataReader
                             rdr = commande.ExecuteReader()
-                            Dim compteur1 As Integer
-                            compteur1 = 0
                             ProgressBar1.Value = 0
                             ProgressBar1.Maximum = maxFolder
                             Dim compteDemo As Integer
@@ -444,7 +442,7 @@ Public Class exportEML
                                 If mcancel = True Then
                                     Exit Sub
                                 End If
-                                ' Skipped rows still advance rowNumber (at 905), so output numbers
+                                ' Skipped rows still advance rowNumber, so output numbers
                                 ' follow the row position in the query.
                                 If rdr(1) <> "" Then
                                     Dim isDeleted As Integer
@@ -1138,8 +1136,7 @@ Public Class exportEML
                     OMMReaderFich.Read(theArrayFich, 0, theArrayFich.Length)
                     OMMReaderFich.Close()
                     'coder la chaine en b64
-                    Dim super As String = Convert.ToBase64String(theArrayFich)
-                    objWriter.WriteLine(super)
+                    objWriter.WriteLine(Convert.ToBase64String(theArrayFich))
                 End If
             End If
         Loop Until ligneRead Is Nothing
