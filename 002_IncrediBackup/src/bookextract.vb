@@ -81,7 +81,7 @@ Public Class bookextract
     Private Sub saveBook()
         ' One file number is used by FileOpen, every PrintLine and FileClose below.
         Dim mfile As Long = FreeFile()
-        Dim mesAdr1 As AdressBook
+        Dim book As AdressBook
         Try
             ' Any file already at the chosen path is deleted before writing.
             If FileExist(myOutFile) Then File.Delete(myOutFile)
@@ -94,22 +94,22 @@ Public Class bookextract
                 ' formatDB3 decides which array holds the contacts: mesAddressesDB3 or
                 ' mesAddressesIMH.
                 If main.mAccounts.mesComptesMail(Me.currentUser).myBook.formatDB3 Then
-                    mesAdr1 = main.mAccounts.mesComptesMail(Me.currentUser).myBook
-                    For ii As Integer = 0 To mesAdr1.mesAddressesDB3.GetLength(0) - 1
+                    book = main.mAccounts.mesComptesMail(Me.currentUser).myBook
+                    For ii As Integer = 0 To book.mesAddressesDB3.GetLength(0) - 1
                         ' Each contact must stay on one output line. vbNewLine is replaced first
                         ' so that "a" CR LF "b" becomes "a b" with one space, not two. The cleaned
                         ' text is written back into the account's book.
-                        mesAdr1.mesAddressesDB3(ii).Notes = mesAdr1.mesAddressesDB3(ii).Notes.Replace(vbNewLine, " ")
-                        mesAdr1.mesAddressesDB3(ii).Notes = mesAdr1.mesAddressesDB3(ii).Notes.Replace(vbCr, " ")
-                        mesAdr1.mesAddressesDB3(ii).Notes = mesAdr1.mesAddressesDB3(ii).Notes.Replace(vbLf, " ")
-                        mesAdr1.mesAddressesDB3(ii).Address = mesAdr1.mesAddressesDB3(ii).Address.Replace(vbNewLine, " ")
-                        mesAdr1.mesAddressesDB3(ii).Address = mesAdr1.mesAddressesDB3(ii).Address.Replace(vbCr, " ")
-                        mesAdr1.mesAddressesDB3(ii).Address = mesAdr1.mesAddressesDB3(ii).Address.Replace(vbLf, " ")
+                        book.mesAddressesDB3(ii).Notes = book.mesAddressesDB3(ii).Notes.Replace(vbNewLine, " ")
+                        book.mesAddressesDB3(ii).Notes = book.mesAddressesDB3(ii).Notes.Replace(vbCr, " ")
+                        book.mesAddressesDB3(ii).Notes = book.mesAddressesDB3(ii).Notes.Replace(vbLf, " ")
+                        book.mesAddressesDB3(ii).Address = book.mesAddressesDB3(ii).Address.Replace(vbNewLine, " ")
+                        book.mesAddressesDB3(ii).Address = book.mesAddressesDB3(ii).Address.Replace(vbCr, " ")
+                        book.mesAddressesDB3(ii).Address = book.mesAddressesDB3(ii).Address.Replace(vbLf, " ")
 
                         ' The empty fields keep columns aligned: Middle name and Title stay blank,
                         ' and Home city through Home fax and the last ten business columns stay
                         ' empty. Favorite is always 1.
-                        PrintLine(mfile, mesAdr1.mesAddressesDB3(ii).FirstName + ",," + mesAdr1.mesAddressesDB3(ii).LastName + "," + mesAdr1.mesAddressesDB3(ii).DisplayName + "," + mesAdr1.mesAddressesDB3(ii).Email + ",," + mesAdr1.mesAddressesDB3(ii).Notes + ",1," + mesAdr1.mesAddressesDB3(ii).Phone + "," + mesAdr1.mesAddressesDB3(ii).Address + ",,,,,," + mesAdr1.mesAddressesDB3(ii).Mobile + "," + mesAdr1.mesAddressesDB3(ii).WebSite + "," + mesAdr1.mesAddressesDB3(ii).Phone2 + ",,,,,,,,,,")
+                        PrintLine(mfile, book.mesAddressesDB3(ii).FirstName + ",," + book.mesAddressesDB3(ii).LastName + "," + book.mesAddressesDB3(ii).DisplayName + "," + book.mesAddressesDB3(ii).Email + ",," + book.mesAddressesDB3(ii).Notes + ",1," + book.mesAddressesDB3(ii).Phone + "," + book.mesAddressesDB3(ii).Address + ",,,,,," + book.mesAddressesDB3(ii).Mobile + "," + book.mesAddressesDB3(ii).WebSite + "," + book.mesAddressesDB3(ii).Phone2 + ",,,,,,,,,,")
                     Next
                 Else
                     With main.mAccounts.mesComptesMail(Me.currentUser).myBook
