@@ -304,7 +304,7 @@ Public Class AccountHeader
             Do While msg <> ""
                 Ret = file1.dwFileAttributes
                 ' 16 is the directory attribute; directories are not listed as folders.
-                If Ret And 16 Then
+                If Ret And vbDirectory Then
                     ' if it's a directory...
                     If (msg <> "..") And (msg <> ".") Then
                     End If
