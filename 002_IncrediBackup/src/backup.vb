@@ -22,6 +22,8 @@ Public Class backup
 
     Private currentUserString As String
     Private currentUserID As String
+    ' The ids of the identities listed in List1, in list order.
+    Private listIds As New List(Of String)
     Private currentOutPath As String
     Private exportation As Boolean
     Private bMarqueeStarted As Boolean
@@ -45,6 +47,7 @@ Public Class backup
         Call main.retrieveAccounts()
 
         List1.Items.Clear()
+        listIds.Clear()
         Me._saveCanceled = False
         Me.StepInt = 1
         Call affichePanel()
@@ -75,6 +78,7 @@ Public Class backup
             End If
 
             List1.Items.Add(main.mAccounts.mesComptesMail(iCurrentAccount).identity)
+            listIds.Add(currentIdentity)
         Next
 
         Return
@@ -137,7 +141,7 @@ Public Class backup
         If StepInt = 1 Then
             currentUser = List1.SelectedIndex
             currentUserString = List1.SelectedItem.ToString()
-            currentUserID = main.mAccounts.mesComptesMail.Where(Function(a) CheckifIdentityIsValid(a.id)).ElementAt(currentUser).id
+            currentUserID = listIds(currentUser)
         End If
 
         If StepInt = 2 Then
